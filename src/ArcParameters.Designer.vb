@@ -1,0 +1,444 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class ArcParameters
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.butLineColor = New System.Windows.Forms.Button()
+        Me.nupdAngle = New SolroRa.Applications.MyNupd()
+        Me.nupdGapY = New SolroRa.Applications.MyNupd()
+        Me.nupdOffsetY = New SolroRa.Applications.MyNupd()
+        Me.nupdOffsetX = New SolroRa.Applications.MyNupd()
+        Me.nupdLineWidth = New SolroRa.Applications.MyNupd()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.nupdSweepangle = New SolroRa.Applications.MyNupd()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.nupdGapX = New SolroRa.Applications.MyNupd()
+        Me.nupdRad2 = New SolroRa.Applications.MyNupd()
+        Me.nupdRad1 = New SolroRa.Applications.MyNupd()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.chkRandom = New System.Windows.Forms.CheckBox()
+        Me.butGenRandom = New System.Windows.Forms.Button()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.nupdAltOffsetX = New SolroRa.Applications.MyNupd()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.nupdAltOffsetY = New SolroRa.Applications.MyNupd()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.nupdScale = New SolroRa.Applications.MyNupd()
+        CType(Me.nupdAngle, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdGapY, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdOffsetY, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdOffsetX, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdLineWidth, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdSweepangle, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdGapX, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdRad2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdRad1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdAltOffsetX, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdAltOffsetY, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nupdScale, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'butLineColor
+        '
+        Me.butLineColor.BackColor = System.Drawing.Color.Blue
+        Me.butLineColor.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.butLineColor.Location = New System.Drawing.Point(160, 85)
+        Me.butLineColor.Name = "butLineColor"
+        Me.butLineColor.Size = New System.Drawing.Size(94, 25)
+        Me.butLineColor.TabIndex = 25
+        Me.butLineColor.UseVisualStyleBackColor = False
+        '
+        'nupdAngle
+        '
+        Me.nupdAngle.DecimalPlaces = 2
+        Me.nupdAngle.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdAngle.Location = New System.Drawing.Point(73, 209)
+        Me.nupdAngle.Maximum = New Decimal(New Integer() {180, 0, 0, 0})
+        Me.nupdAngle.Minimum = New Decimal(New Integer() {180, 0, 0, -2147483648})
+        Me.nupdAngle.Name = "nupdAngle"
+        Me.nupdAngle.Size = New System.Drawing.Size(57, 23)
+        Me.nupdAngle.TabIndex = 15
+        Me.nupdAngle.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'nupdGapY
+        '
+        Me.nupdGapY.DecimalPlaces = 2
+        Me.nupdGapY.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdGapY.Location = New System.Drawing.Point(73, 180)
+        Me.nupdGapY.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdGapY.Name = "nupdGapY"
+        Me.nupdGapY.Size = New System.Drawing.Size(57, 23)
+        Me.nupdGapY.TabIndex = 13
+        Me.nupdGapY.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'nupdOffsetY
+        '
+        Me.nupdOffsetY.DecimalPlaces = 2
+        Me.nupdOffsetY.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdOffsetY.Location = New System.Drawing.Point(73, 64)
+        Me.nupdOffsetY.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdOffsetY.Name = "nupdOffsetY"
+        Me.nupdOffsetY.Size = New System.Drawing.Size(57, 23)
+        Me.nupdOffsetY.TabIndex = 5
+        Me.nupdOffsetY.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'nupdOffsetX
+        '
+        Me.nupdOffsetX.DecimalPlaces = 2
+        Me.nupdOffsetX.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdOffsetX.Location = New System.Drawing.Point(73, 35)
+        Me.nupdOffsetX.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdOffsetX.Name = "nupdOffsetX"
+        Me.nupdOffsetX.Size = New System.Drawing.Size(57, 23)
+        Me.nupdOffsetX.TabIndex = 3
+        Me.nupdOffsetX.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'nupdLineWidth
+        '
+        Me.nupdLineWidth.DecimalPlaces = 2
+        Me.nupdLineWidth.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdLineWidth.Location = New System.Drawing.Point(73, 6)
+        Me.nupdLineWidth.Minimum = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdLineWidth.Name = "nupdLineWidth"
+        Me.nupdLineWidth.Size = New System.Drawing.Size(57, 23)
+        Me.nupdLineWidth.TabIndex = 1
+        Me.nupdLineWidth.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nupdLineWidth.Value = New Decimal(New Integer() {12, 0, 0, 65536})
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label7.Location = New System.Drawing.Point(144, 67)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(59, 15)
+        Me.Label7.TabIndex = 24
+        Me.Label7.Text = "Line color"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label6.Location = New System.Drawing.Point(5, 211)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(41, 15)
+        Me.Label6.TabIndex = 14
+        Me.Label6.Text = "Rotate"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label5.Location = New System.Drawing.Point(5, 182)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(38, 15)
+        Me.Label5.TabIndex = 12
+        Me.Label5.Text = "Gap Y"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label3.Location = New System.Drawing.Point(5, 66)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(49, 15)
+        Me.Label3.TabIndex = 4
+        Me.Label3.Text = "Offset Y"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label2.Location = New System.Drawing.Point(5, 39)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(49, 15)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "Offset X"
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label1.Location = New System.Drawing.Point(5, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(62, 15)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "Line width"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label4.Location = New System.Drawing.Point(5, 240)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(41, 15)
+        Me.Label4.TabIndex = 16
+        Me.Label4.Text = "Sweep"
+        '
+        'nupdSweepangle
+        '
+        Me.nupdSweepangle.DecimalPlaces = 2
+        Me.nupdSweepangle.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdSweepangle.Location = New System.Drawing.Point(73, 238)
+        Me.nupdSweepangle.Maximum = New Decimal(New Integer() {360, 0, 0, 0})
+        Me.nupdSweepangle.Name = "nupdSweepangle"
+        Me.nupdSweepangle.Size = New System.Drawing.Size(57, 23)
+        Me.nupdSweepangle.TabIndex = 17
+        Me.nupdSweepangle.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nupdSweepangle.Value = New Decimal(New Integer() {45, 0, 0, 0})
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label8.Location = New System.Drawing.Point(5, 153)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(38, 15)
+        Me.Label8.TabIndex = 10
+        Me.Label8.Text = "Gap X"
+        '
+        'nupdGapX
+        '
+        Me.nupdGapX.DecimalPlaces = 2
+        Me.nupdGapX.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdGapX.Location = New System.Drawing.Point(73, 151)
+        Me.nupdGapX.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdGapX.Name = "nupdGapX"
+        Me.nupdGapX.Size = New System.Drawing.Size(57, 23)
+        Me.nupdGapX.TabIndex = 11
+        Me.nupdGapX.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'nupdRad2
+        '
+        Me.nupdRad2.DecimalPlaces = 2
+        Me.nupdRad2.Location = New System.Drawing.Point(197, 38)
+        Me.nupdRad2.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
+        Me.nupdRad2.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nupdRad2.Name = "nupdRad2"
+        Me.nupdRad2.Size = New System.Drawing.Size(57, 23)
+        Me.nupdRad2.TabIndex = 23
+        Me.nupdRad2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nupdRad2.Value = New Decimal(New Integer() {30, 0, 0, 0})
+        '
+        'nupdRad1
+        '
+        Me.nupdRad1.DecimalPlaces = 2
+        Me.nupdRad1.Location = New System.Drawing.Point(197, 9)
+        Me.nupdRad1.Maximum = New Decimal(New Integer() {200, 0, 0, 0})
+        Me.nupdRad1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nupdRad1.Name = "nupdRad1"
+        Me.nupdRad1.Size = New System.Drawing.Size(57, 23)
+        Me.nupdRad1.TabIndex = 21
+        Me.nupdRad1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nupdRad1.Value = New Decimal(New Integer() {30, 0, 0, 0})
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label9.Location = New System.Drawing.Point(143, 42)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(43, 15)
+        Me.Label9.TabIndex = 22
+        Me.Label9.Text = "Height"
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label10.Location = New System.Drawing.Point(143, 11)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(39, 15)
+        Me.Label10.TabIndex = 20
+        Me.Label10.Text = "Width"
+        '
+        'chkRandom
+        '
+        Me.chkRandom.Appearance = System.Windows.Forms.Appearance.Button
+        Me.chkRandom.Location = New System.Drawing.Point(141, 238)
+        Me.chkRandom.Name = "chkRandom"
+        Me.chkRandom.Size = New System.Drawing.Size(62, 24)
+        Me.chkRandom.TabIndex = 18
+        Me.chkRandom.Text = "Random"
+        Me.chkRandom.UseVisualStyleBackColor = True
+        '
+        'butGenRandom
+        '
+        Me.butGenRandom.Location = New System.Drawing.Point(142, 267)
+        Me.butGenRandom.Name = "butGenRandom"
+        Me.butGenRandom.Size = New System.Drawing.Size(61, 23)
+        Me.butGenRandom.TabIndex = 19
+        Me.butGenRandom.Text = "Seed"
+        Me.butGenRandom.UseVisualStyleBackColor = True
+        Me.butGenRandom.Visible = False
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label11.Location = New System.Drawing.Point(5, 95)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(62, 15)
+        Me.Label11.TabIndex = 6
+        Me.Label11.Text = "Altoffset X"
+        '
+        'nupdAltOffsetX
+        '
+        Me.nupdAltOffsetX.DecimalPlaces = 2
+        Me.nupdAltOffsetX.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdAltOffsetX.Location = New System.Drawing.Point(73, 93)
+        Me.nupdAltOffsetX.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdAltOffsetX.Name = "nupdAltOffsetX"
+        Me.nupdAltOffsetX.Size = New System.Drawing.Size(57, 23)
+        Me.nupdAltOffsetX.TabIndex = 7
+        Me.nupdAltOffsetX.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label12.Location = New System.Drawing.Point(5, 124)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(62, 15)
+        Me.Label12.TabIndex = 8
+        Me.Label12.Text = "Altoffset Y"
+        '
+        'nupdAltOffsetY
+        '
+        Me.nupdAltOffsetY.DecimalPlaces = 2
+        Me.nupdAltOffsetY.Increment = New Decimal(New Integer() {1, 0, 0, 65536})
+        Me.nupdAltOffsetY.Location = New System.Drawing.Point(73, 122)
+        Me.nupdAltOffsetY.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
+        Me.nupdAltOffsetY.Name = "nupdAltOffsetY"
+        Me.nupdAltOffsetY.Size = New System.Drawing.Size(57, 23)
+        Me.nupdAltOffsetY.TabIndex = 9
+        Me.nupdAltOffsetY.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.Label13.Location = New System.Drawing.Point(141, 128)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(34, 15)
+        Me.Label13.TabIndex = 22
+        Me.Label13.Text = "Scale"
+        '
+        'nupdScale
+        '
+        Me.nupdScale.DecimalPlaces = 2
+        Me.nupdScale.Location = New System.Drawing.Point(195, 124)
+        Me.nupdScale.Maximum = New Decimal(New Integer() {500, 0, 0, 0})
+        Me.nupdScale.Minimum = New Decimal(New Integer() {10, 0, 0, 0})
+        Me.nupdScale.Name = "nupdScale"
+        Me.nupdScale.Size = New System.Drawing.Size(57, 23)
+        Me.nupdScale.TabIndex = 23
+        Me.nupdScale.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nupdScale.Value = New Decimal(New Integer() {100, 0, 0, 0})
+        '
+        'ArcParameters
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.Control
+        Me.Controls.Add(Me.chkRandom)
+        Me.Controls.Add(Me.butGenRandom)
+        Me.Controls.Add(Me.nupdScale)
+        Me.Controls.Add(Me.nupdRad2)
+        Me.Controls.Add(Me.Label13)
+        Me.Controls.Add(Me.nupdRad1)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.Label10)
+        Me.Controls.Add(Me.butLineColor)
+        Me.Controls.Add(Me.nupdSweepangle)
+        Me.Controls.Add(Me.nupdAngle)
+        Me.Controls.Add(Me.nupdGapX)
+        Me.Controls.Add(Me.nupdGapY)
+        Me.Controls.Add(Me.nupdAltOffsetY)
+        Me.Controls.Add(Me.nupdAltOffsetX)
+        Me.Controls.Add(Me.nupdOffsetY)
+        Me.Controls.Add(Me.nupdOffsetX)
+        Me.Controls.Add(Me.nupdLineWidth)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.Label12)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "ArcParameters"
+        Me.Size = New System.Drawing.Size(255, 304)
+        CType(Me.nupdAngle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdGapY, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdOffsetY, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdOffsetX, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdLineWidth, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdSweepangle, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdGapX, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdRad2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdRad1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdAltOffsetX, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdAltOffsetY, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nupdScale, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents butLineColor As System.Windows.Forms.Button
+    Friend WithEvents nupdAngle As MyNupd
+    Friend WithEvents nupdGapY As MyNupd
+    Friend WithEvents nupdOffsetY As MyNupd
+    Friend WithEvents nupdOffsetX As MyNupd
+    Friend WithEvents nupdLineWidth As MyNupd
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents nupdSweepangle As MyNupd
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents nupdGapX As MyNupd
+    Friend WithEvents nupdRad2 As MyNupd
+    Friend WithEvents nupdRad1 As MyNupd
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents chkRandom As System.Windows.Forms.CheckBox
+    Friend WithEvents butGenRandom As System.Windows.Forms.Button
+    Friend WithEvents Label11 As Label
+    Friend WithEvents nupdAltOffsetX As MyNupd
+    Friend WithEvents Label12 As Label
+    Friend WithEvents nupdAltOffsetY As MyNupd
+    Friend WithEvents Label13 As Label
+    Friend WithEvents nupdScale As MyNupd
+End Class
