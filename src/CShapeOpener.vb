@@ -59,7 +59,7 @@ Friend Class CShapeOpener
             ' Previews are read from an Images folder that sits beside the shapes folder, not
             ' inside it.
             Dim imgpath As String = Path.GetDirectoryName(pth) & "\Images\" & lstCustShapes.SelectedItem & ".png"
-            Dim b As New Bitmap(imgpath)
+            Dim b As New Bitmap(LocalPath(imgpath))
             picCShape.Image = b
 
         Catch ex As Exception

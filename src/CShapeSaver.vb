@@ -49,7 +49,7 @@ Friend Class CShapeSaver
     Private Sub CShapeSaver_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Dim strArr As String() = GetFiles(pth, "*.cshp")
-            For Each Str In strArr
+            For Each Str As String In strArr
                 lstCustShapes.Items.Add(Path.GetFileNameWithoutExtension(Str))
             Next
         Catch ex As Exception
@@ -64,7 +64,7 @@ Friend Class CShapeSaver
             ' Previews sit in an Images folder beside the shapes folder, e.g. pth C:\Data\Shapes
             ' gives C:\Data\Images\name.png.
             Dim str As String = Path.GetDirectoryName(pth) & "\Images\" & lstCustShapes.SelectedItem & ".png"
-            Dim img As Image = FromFile(str)
+            Dim img As Image = FromFile(LocalPath(str))
             ' Keep a copy and dispose the loaded image, because FromFile holds the png file open
             ' until disposed.
             picCShape.Image = img.Clone

@@ -1,4 +1,3 @@
-Imports SolroRa.Applications.IShape
 
 Public Class Circle
     Implements IShape
@@ -16,7 +15,7 @@ Public Class Circle
     Private _rotRand As Boolean
     Private _image As Image
     Private _lineColor As Color = Color.Blue
-    Dim _stype As ShapeType = ShapeType.Circle
+    Dim _stype As IShape.ShapeType = IShape.ShapeType.Circle
     Private _name As String
     Dim _width As Single = 30
     Private _heigth As Single = 30
@@ -25,9 +24,9 @@ Public Class Circle
     Dim _isvisible As Boolean = True
     Dim rnd As New Random
 
-    Public Event PropertyChanged As PropertyChangedEventHandler Implements IShape.PropertyChanged
-    Public Event NameChanged As NameChangedEventHandler Implements IShape.NameChanged
-    Public Event ThumbnailChanged As ThumbnailChangedEventHandler Implements IShape.ThumbnailChanged
+    Public Event PropertyChanged As IShape.PropertyChangedEventHandler Implements IShape.PropertyChanged
+    Public Event NameChanged As IShape.NameChangedEventHandler Implements IShape.NameChanged
+    Public Event ThumbnailChanged As IShape.ThumbnailChangedEventHandler Implements IShape.ThumbnailChanged
 
     Private _scalePct As Integer = 100
     ''' <summary>
@@ -324,12 +323,12 @@ Public Class Circle
         End Set
     End Property
 
-    Public Property SType As ShapeType Implements IShape.SType
+    Public Property SType As IShape.ShapeType Implements IShape.SType
         Get
 
             Return _stype
         End Get
-        Set(value As ShapeType)
+        Set(value As IShape.ShapeType)
             _stype = value
             RaiseEvent PropertyChanged(Me)
         End Set

@@ -289,7 +289,7 @@ Public Class LineSegment
                     ' The index runs across the whole drawing and wraps at 100 without restarting
                     ' per row. RandomAngles must therefore hold at least 100 entries whenever
                     ' RotateRandom is on.
-                    g.RotateTransform(DirectCast(Me.RandomAngles(cnt_rand), Single))
+                    g.RotateTransform(CType(Me.RandomAngles(cnt_rand), Single))
                 Else
 
                     g.RotateTransform(Me.RotateAngle)

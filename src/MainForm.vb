@@ -84,10 +84,10 @@ Public Class MainForm
 
             ' Each subfolder of Patterns becomes a category. Files placed directly in Patterns or
             ' Images are never listed.
-            For Each dir In Directory.GetDirectories(pattDir)
+            For Each dir As String In Directory.GetDirectories(pattDir)
                 lstPattsubcat.Items.Add(Path.GetFileName(dir))
             Next
-            For Each dir In Directory.GetDirectories(ImageDir)
+            For Each dir As String In Directory.GetDirectories(ImageDir)
                 lstCategories.Items.Add(Path.GetFileName(dir))
             Next
 
@@ -419,7 +419,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub LayerContainer1_LayersCleared()
+    Private Sub LayerContainer1_LayersCleared() Handles layerCont.LayersCleared
         butUp.Enabled = False
         butDown.Enabled = False
         butDel.Enabled = False
@@ -492,7 +492,7 @@ Public Class MainForm
         ' no message.
         Dim p As New Diagnostics.ProcessStartInfo(Path.GetDirectoryName(Application.ExecutablePath) & "\" & "PatternDesigner Manual v1.0.4.pdf")
         p.UseShellExecute = True
-        Start(p)
+        Start(ForDesktop(p))
     End Sub
 
     Private Sub Canvas1_ImageRedrawn() Handles Canvas1.ImageRedrawn
@@ -714,7 +714,7 @@ Public Class MainForm
             imgListLibrary.Images.Clear()
             Dim imgs = Directory.GetFiles(ImageDir & "\" & lstCategories.SelectedItem, "*.png")
             For Each img In imgs
-                Dim ag = Image.FromFile(img)
+                Dim ag = Image.FromFile(LocalPath(img))
                 imgListLibrary.Images.Add(img, ag)
                 Dim lv As New ListViewItem(Path.GetFileNameWithoutExtension(img), imgListLibrary.Images.Count - 1)
                 lv.ImageKey = img
@@ -768,7 +768,7 @@ Public Class MainForm
     Private Sub lsvImages_DoubleClick(sender As Object, e As EventArgs) Handles lsvImages.DoubleClick
         Try
             If lsvImages.SelectedItems.Count = 0 Then Exit Sub
-            Dim imgs As Image = Image.FromFile(lsvImages.SelectedItems(0).Tag)
+            Dim imgs As Image = Image.FromFile(LocalPath(lsvImages.SelectedItems(0).Tag))
             ' Scales the image to fit a 200 pixel box and keeps its aspect ratio. Example: 800x400
             ' gives a = 2 and a 200x100 bitmap. 300x600 gives 100x200, and a 500x500 square gives
             ' 200x200. Images within 200 keep their own size.
@@ -844,7 +844,7 @@ Public Class MainForm
                 If c.Substring(c.Length - 9, 5) = "thumb" Then
                     Dim a = c.Substring(0, c.Length - 10) & ".png"
                     If Not File.Exists(a) Then Continue For
-                    Dim im As Image = Image.FromFile(c)
+                    Dim im As Image = Image.FromFile(LocalPath(c))
                     imgCustom.Images.Add(a, im)
                     Dim lv As New ListViewItem(Path.GetFileNameWithoutExtension(a))
                     lv.ImageKey = a
@@ -864,7 +864,7 @@ Public Class MainForm
             If lsvShapes.SelectedItems.Count = 0 Then Exit Sub
             ' Same scaling as lsvImages_DoubleClick: the image is fitted into a 200 pixel box with
             ' its aspect ratio kept.
-            Dim imgs As Image = Image.FromFile(lsvShapes.SelectedItems(0).Tag)
+            Dim imgs As Image = Image.FromFile(LocalPath(lsvShapes.SelectedItems(0).Tag))
             Dim a As Single = imgs.Width / imgs.Height
             Dim b As Bitmap
             If a > 1 Then
@@ -922,6 +922,6 @@ Public Class MainForm
     Private Sub SupportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SupportToolStripMenuItem.Click
         Dim p As New Diagnostics.ProcessStartInfo("https://www.facebook.com/groups/examplegroup")
         p.UseShellExecute = True
-        Start(p)
+        Start(ForDesktop(p))
     End Sub
 End Class

@@ -325,17 +325,7 @@ Public Class Rect
                 Else
                     g.RotateTransform(Me.RotateAngle)
                 End If
-                ' Color equality also compares the colour's name, so only the named Transparent
-                ' skips the fill; an ARGB colour with zero alpha still takes the fill branch.
-                If Me.FillColor <> Color.Transparent Then
-                    ' The rectangle is centred on the translated origin, so rotation turns it
-                    ' about its own centre. Point and Size take integers, so positions and sizes
-                    ' are rounded to whole pixels.
-                    g.FillRectangle(New SolidBrush(Me.FillColor), New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
-                    g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
-                Else
-                    g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
-                End If
+                DrawTile(g, p)
 
                 ' This clears the whole transform of g before the next tile, including any
                 ' transform the caller set before calling Draw.
@@ -354,7 +344,24 @@ Public Class Rect
 
     End Sub
 
-    Public Function Clone() As IShape Implements IShape.Clone
+    ''' <summary>
+    ''' Draws one tile centred on the origin of g.
+    ''' </summary>
+    Protected Overridable Sub DrawTile(g As Graphics, p As Pen)
+        ' Color equality also compares the colour's name, so only the named Transparent
+        ' skips the fill; an ARGB colour with zero alpha still takes the fill branch.
+        If Me.FillColor <> Color.Transparent Then
+            ' The rectangle is centred on the translated origin, so rotation turns it
+            ' about its own centre. Point and Size take integers, so positions and sizes
+            ' are rounded to whole pixels.
+            g.FillRectangle(New SolidBrush(Me.FillColor), New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
+            g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
+        Else
+            g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
+        End If
+    End Sub
+
+    Public Overridable Function Clone() As IShape Implements IShape.Clone
         Dim r As New Rect With {.DOffsetX = Me.DOffsetX, .DOffsetY = Me.DOffsetY, .FillColor = Me.FillColor, .OffsetX = Me.OffsetX, .OffsetY = Me.OffsetY, .GapX = Me.GapX, .GapY = Me.GapY, .Height = Me.Height, .Width = Me.Width, .Name = Me.Name & "- Copy",
         .RotateAngle = Me.RotateAngle, .LineWidth = Me.LineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible}
         ' The angles are copied before RotateRandom is set. The setter only generates new angles
@@ -367,7 +374,7 @@ Public Class Rect
     Sub Flip(r As RotateFlipType) Implements IShape.Flip
         Throw New NotImplementedException()
     End Sub
-    Function GetXML() As String Implements IShape.GetXML
+    Overridable Function GetXML() As String Implements IShape.GetXML
         Try
             Return "<shape type=""rectangle"">
 <name>" & Name & "</name>

@@ -575,7 +575,7 @@ Friend Class Shapemaker
             If File.Exists(imgFile) Then
                 File.Delete(imgFile)
             End If
-            bmp2.Save(imgFile)
+            bmp2.Save(LocalPath(imgFile))
             'Save the thumbnail
             Dim bmp3 As New Bitmap(48, 48)
             bmp3.MakeTransparent()
@@ -586,7 +586,7 @@ Friend Class Shapemaker
             grph.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, 47, 47))
             ' bmp2 can only be released once it has been drawn into the thumbnail.
             bmp2.Dispose()
-            bmp3.Save(imgpth & "\" & cplxShape.Name & "_thumb.png")
+            bmp3.Save(LocalPath(imgpth & "\" & cplxShape.Name & "_thumb.png"))
             bmp3.Dispose()
         Catch ex As Exception
             DE(ex)

@@ -1,0 +1,122 @@
+''' <summary>
+''' Jobs 3, 4 and 5: adding a layer through SelectShape, editing it, and the layer list.
+''' </summary>
+Public Class LayerTests
+    Private ReadOnly Picture As String = Png(Path.Combine(Path.GetTempPath(), "pd-wide.png"), 1000, 500, Color.Red)
+
+    <Fact>
+    Sub PlusButton_AddsEachKindAsANamedLayerThatTheCanvasDraws()
+        Dim f = Started()
+        Dim kinds = {GetType(Line), GetType(LineSegment), GetType(Circle), GetType(Arc), GetType(Rect), GetType(Triangle), GetType(Img)}
+        For i = 0 To 6
+            Dim kind = i
+            Dim before = Snapshot(f.Canvas1.FinalImage)
+            WhenShown(Of SelectShape)(Sub(d)
+                                          d.ComboBox1.SelectedIndex = kind
+                                          d.TextBox1.Text = "layer " & kind
+                                          If kind = 6 Then d.LoadPicture(Picture)
+                                          d.butOK.PerformClick()
+                                      End Sub)
+            Run(f, "Button1_Click")
+            Dim s = f.Canvas1.Shapes.Last
+            Assert.IsType(kinds(kind), s)
+            Assert.Equal("layer " & kind, s.Name)
+            Assert.Same(s, CType(f.layerCont.Controls(kind), Layer).Shape)
+            Assert.NotEqual(before, Snapshot(f.Canvas1.FinalImage))
+        Next
+        ' The picture is fitted into 200 pixels, keeping its proportions.
+        Assert.Equal(New Size(200, 100), f.Canvas1.Shapes.Last.Image.Size)
+    End Sub
+
+    <Fact>
+    Sub SelectShape_StaysOpenWithoutANameOrWithoutAPicture()
+        Dim d As New SelectShape(New Size(100, 100))
+        d.Show()
+        d.TextBox1.Text = "  "
+        d.butOK.PerformClick()
+        Assert.Equal(DialogResult.None, d.DialogResult)
+        d.TextBox1.Text = "picture"
+        d.ComboBox1.SelectedIndex = 6
+        d.butOK.PerformClick()
+        Assert.Equal(DialogResult.None, d.DialogResult)
+        d.LoadPicture(Picture)
+        Assert.Equal(New Size(100, 50), d.GetImage.Size)
+        d.butOK.PerformClick()
+        Assert.Equal(DialogResult.OK, d.DialogResult)
+    End Sub
+
+    <Fact>
+    Sub Triangle_FillsTheInsideOfItsTileAndLeavesTheCornersOfItsBox()
+        Dim t As New Triangle With {.Width = 40, .Height = 40, .OffsetX = 50, .OffsetY = 50, .GapX = 100, .GapY = 100, .FillColor = Color.Red, .LineColor = Color.Red}
+        Using b As New Bitmap(100, 100)
+            Dim g = Graphics.FromImage(b)
+            g.Clear(Color.White)
+            t.Draw(g, b.Size)
+            Assert.Equal(Color.Red.ToArgb, b.GetPixel(50, 55).ToArgb)
+            Assert.Equal(Color.White.ToArgb, b.GetPixel(33, 33).ToArgb)
+            Assert.Equal(Color.White.ToArgb, b.GetPixel(67, 33).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Editor_NumberAndChosenColourReachTheShapeAndTheCanvas()
+        Dim f = Started()
+        Dim c As New Circle With {.Name = "c"}
+        f.layerCont.AddLayer(New Layer(c))
+        Assert.True(f.CircleParameters1.Visible)
+        f.Canvas1.Modified = False
+        f.CircleParameters1.nupdRad1.Value = 60
+        Assert.Equal(60, c.Width)
+        Assert.True(f.CircleParameters1.Visible)
+        Assert.True(f.Canvas1.Modified)
+        Dim green = Color.FromArgb(255, 10, 200, 30)
+        Assert.Equal(0, Count(f.Canvas1, green))
+        PickColor(green)
+        Run(f.CircleParameters1, "butFillColor_Click")
+        Assert.Equal(green.ToArgb, c.FillColor.ToArgb)
+        Assert.NotEqual(0, Count(f.Canvas1, green))
+    End Sub
+
+    <Fact>
+    Sub Layers_HideRenameMoveDuplicateAndDelete()
+        Dim f = Started()
+        Dim r As New Rect With {.Name = "r", .FillColor = Color.Red, .LineColor = Color.Red}
+        Dim c As New Circle With {.Name = "c", .FillColor = Color.Blue, .LineColor = Color.Blue}
+        f.layerCont.AddLayer(New Layer(r))
+        f.layerCont.AddLayer(New Layer(c))
+        Dim lr = CType(f.layerCont.Controls(0), Layer)
+
+        CType(Field(lr, "_eye"), CheckBox).Checked = True
+        Assert.False(r.IsVisible)
+        Assert.Equal(0, Count(f.Canvas1, Color.Red))
+        CType(Field(lr, "_eye"), CheckBox).Checked = False
+        Assert.NotEqual(0, Count(f.Canvas1, Color.Red))
+
+        Run(lr, "Layer_DoubleClick")
+        CType(Field(lr, "t"), TextBox).Text = " rr "
+        Run(lr, "t_LostFocus")
+        Assert.Equal("rr", r.Name)
+
+        ' c, added last, is selected and on top.
+        Run(f, "Button3_Click")
+        Assert.Equal(New IShape() {c, r}, f.Canvas1.Shapes)
+        Run(f, "Button2_Click")
+        Assert.Equal(New IShape() {r, c}, f.Canvas1.Shapes)
+
+        Run(f, "butDuplicate_Click")
+        Assert.Equal("c- Copy", f.Canvas1.Shapes.Last.Name)
+        Assert.IsType(Of Circle)(f.Canvas1.Shapes.Last)
+
+        ' Deleting the selected copy selects the layer below it.
+        Run(f, "butDel_Click")
+        Assert.Equal(New IShape() {r, c}, f.Canvas1.Shapes)
+        Assert.True(CType(f.layerCont.Controls(1), Layer).Selected)
+
+        ' Deleting the last layers hides the editor and disables the layer buttons.
+        Run(f, "butDel_Click")
+        Run(f, "butDel_Click")
+        Assert.Empty(f.Canvas1.Shapes)
+        Assert.False(f.butDel.Enabled)
+        Assert.False(f.CircleParameters1.Visible)
+    End Sub
+End Class
