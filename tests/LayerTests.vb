@@ -48,8 +48,7 @@ Public Class LayerTests
     <Fact>
     Sub Triangle_FillsTheInsideOfItsTileAndLeavesTheCornersOfItsBox()
         Dim t As New Triangle With {.Width = 40, .Height = 40, .OffsetX = 50, .OffsetY = 50, .GapX = 100, .GapY = 100, .FillColor = Color.Red, .LineColor = Color.Red}
-        Using b As New Bitmap(100, 100)
-            Dim g = Graphics.FromImage(b)
+        Using b As New Bitmap(100, 100), g = Graphics.FromImage(b)
             g.Clear(Color.White)
             t.Draw(g, b.Size)
             Assert.Equal(Color.Red.ToArgb, b.GetPixel(50, 55).ToArgb)

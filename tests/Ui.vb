@@ -26,7 +26,7 @@ Module Ui
     ''' Answers the next form that shows and fits, such as a dialog opened with ShowDialog.
     ''' </summary>
     Sub WhenShown(Of T As Form)(answer As Action(Of T), Optional fits As Func(Of T, Boolean) = Nothing)
-        Dim tm As New Timer With {.Interval = 50}
+        Dim tm As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (fits Is Nothing OrElse fits(x)))
                                 If f Is Nothing Then Return
@@ -90,10 +90,11 @@ Module Ui
 
     Function Png(fileName As String, w As Integer, h As Integer, col As Color) As String
         Directory.CreateDirectory(Path.GetDirectoryName(fileName))
-        Using b As New Bitmap(w, h)
-            Graphics.FromImage(b).Clear(col)
+        Using b As New Bitmap(w, h), g = Graphics.FromImage(b)
+            g.Clear(col)
             b.Save(fileName, Imaging.ImageFormat.Png)
         End Using
         Return fileName
     End Function
 End Module
+
