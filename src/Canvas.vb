@@ -33,6 +33,9 @@ Public Class Canvas
         gImg = Graphics.FromImage(_drawImage)
         If _isTransparent Then
             _drawImage.MakeTransparent()
+            ' Under Mono, MakeTransparent replaces the bitmap's pixels beneath any Graphics already
+            ' made from it, so the Graphics is made again.
+            gImg = Graphics.FromImage(_drawImage)
             ' Transparent areas are shown against light gray on screen, while the saved bitmap
             ' keeps alpha 0.
             Me.BackColor = Color.LightGray
