@@ -30,12 +30,11 @@ Public Class Canvas
     Public Sub ReDrawImage()
         ' A fresh Graphics is needed because CreateNewImage and ImageSize replace _drawImage,
         ' leaving any older Graphics bound to the previous bitmap.
+        ' Under Mono, MakeTransparent replaces the bitmap's pixels beneath any Graphics already made
+        ' from it, so it comes first.
+        If _isTransparent Then _drawImage.MakeTransparent()
         gImg = Graphics.FromImage(_drawImage)
         If _isTransparent Then
-            _drawImage.MakeTransparent()
-            ' Under Mono, MakeTransparent replaces the bitmap's pixels beneath any Graphics already
-            ' made from it, so the Graphics is made again.
-            gImg = Graphics.FromImage(_drawImage)
             ' Transparent areas are shown against light gray on screen, while the saved bitmap
             ' keeps alpha 0.
             Me.BackColor = Color.LightGray
