@@ -21,6 +21,8 @@ Public Class ArcParameters
             nupdLineWidth.Value = .ActLineWidth
             nupdOffsetX.Value = .OffsetX
             nupdOffsetY.Value = .OffsetY
+            nupdAltOffsetX.Value = .DOffsetX
+            nupdAltOffsetY.Value = .DOffsetY
 
             nupdSweepangle.Value = .SweepAngle
             nupdGapY.Value = .GapY
@@ -68,6 +70,10 @@ Public Class ArcParameters
             curLine.Width = sender.value
         ElseIf sender Is nupdRad2 Then
             curLine.Height = sender.value
+        ElseIf sender Is nupdAltOffsetX Then
+            curLine.DOffsetX = sender.value
+        ElseIf sender Is nupdAltOffsetY Then
+            curLine.DOffsetY = sender.value
         ElseIf sender Is nupdScale Then
             ' Scale is stored as a whole number, and CInt rounds halves to even, so 100.5 gives
             ' 100 and 101.5 gives 102.

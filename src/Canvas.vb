@@ -116,7 +116,7 @@ Public Class Canvas
 
     End Sub
     Public Sub SaveFile(pth As String)
-        _drawImage.Save(pth)
+        _drawImage.Save(pth, If(_isTransparent, Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
     End Sub
     Public Sub CreateNewImage(sz As Size)
         Me.ClearShapes()
@@ -189,7 +189,7 @@ Public Class Canvas
         Me.Size = New Size(Me.ImageSize.Width * pct / 100, Me.ImageSize.Height * pct / 100)
 
         If _drawImage IsNot Nothing Then
-            Me.CreateGraphics.DrawImage(_drawImage, New Rectangle(New Point(0, 0), Me.Size))
+            Me.Invalidate()
         End If
     End Sub
 

@@ -386,7 +386,9 @@ Public Class Img
     End Function
 
     Public Sub Flip(r As System.Drawing.RotateFlipType) Implements IShape.Flip
-        ' This rotates or flips the stored bitmap itself.
+        ' This rotates or flips a copy of the stored bitmap, which then replaces it: under Mono, a
+        ' bitmap that a Graphics has been made on does not flip.
+        _image = CType(_image.Clone, Image)
         _image.RotateFlip(r)
         RaiseEvent PropertyChanged(Me)
 

@@ -387,6 +387,8 @@ Public Class MainForm
             Canvas1.CreateNewImage(New Size(CInt(s.cboSize.Text.Split("x")(0)), CInt(s.cboSize.Text.Split("x")(1))))
 
             layerCont.ClearLayers()
+            curPat = New Pattern
+            Canvas1.Modified = False
         End If
 
 
@@ -460,6 +462,7 @@ Public Class MainForm
             ElseIf e.KeyCode = Keys.R Then
                 butDel_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.S Then
+                SavePatternToolStripMenuItem_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.E Then
                 ExportToolStripMenuItem_Click(Nothing, Nothing)
             End If
@@ -645,6 +648,7 @@ Public Class MainForm
 
                 End With
                 butBackColor.BackColor = curPat.BackColor
+                chkTransparent.Checked = curPat.IsTransparent
                 txtAuthor.Text = curPat.Author
                 For Each l In curPat.Layers
                     Dim lyr As New Layer(l)

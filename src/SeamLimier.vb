@@ -130,8 +130,8 @@ Public Class SeamLimier
     End Sub
 
     Private Sub SeamLimier_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-        ' The 8 is the handle size, so the box reaches the far edge of handle 4.
-        Dim rSize As Size = New Size(_resizeHandles(4).Left - _resizeHandles(0).Left + 8, _resizeHandles(4).Top - _resizeHandles(0).Top + 8)
+        ' Handle 4's own size is added, so the box reaches its far edge.
+        Dim rSize As Size = New Size(_resizeHandles(4).Right - _resizeHandles(0).Left, _resizeHandles(4).Bottom - _resizeHandles(0).Top)
         If Not zoomedImage Is Nothing Then
             e.Graphics.DrawImage(zoomedImage, New Rectangle(New Point(0, 0), zoomedImage.Size))
             e.Graphics.DrawRectangle(selPen, New Rectangle(_resizeHandles(0).Location, rSize))
@@ -142,8 +142,8 @@ Public Class SeamLimier
     Public Function GetMarkedSize() As SizeF
         ' At 0.25 a 1000 x 800 picture gives a 251 x 201 control with handle 4 at (242, 192), so
         ' the width is 250 / 0.25 = 1000.
-        Dim w As Single = (_resizeHandles(4).Left + 8 - _resizeHandles(0).Left) / currentZoom
-        Dim h As Single = (_resizeHandles(4).Top + 8 - _resizeHandles(0).Top) / currentZoom
+        Dim w As Single = (_resizeHandles(4).Right - _resizeHandles(0).Left) / currentZoom
+        Dim h As Single = (_resizeHandles(4).Bottom - _resizeHandles(0).Top) / currentZoom
         Return New SizeF(w, h)
     End Function
     Public Function GetMarkedImage() As Image
@@ -152,14 +152,14 @@ Public Class SeamLimier
         End If
         Dim x As Single = (_resizeHandles(0).Left) / currentZoom
         Dim y As Single = (_resizeHandles(0).Top) / currentZoom
-        Dim w As Single = (_resizeHandles(4).Left + 8 - _resizeHandles(0).Left) / currentZoom
-        Dim h As Single = (_resizeHandles(4).Top + 8 - _resizeHandles(0).Top) / currentZoom
+        Dim w As Single = (_resizeHandles(4).Right - _resizeHandles(0).Left) / currentZoom
+        Dim h As Single = (_resizeHandles(4).Bottom - _resizeHandles(0).Top) / currentZoom
 
-        ' This is a new Bitmap on every call. Drawing the original at (-x, -y) puts its pixel (x,
-        ' y) at (0, 0). Handle 0 at (10, 20) with zoom 0.25 gives (40, 80).
+        ' This is a new Bitmap on every call. The original's pixel (x, y) goes to (0, 0). Handle 0
+        ' at (10, 20) with zoom 0.25 gives (40, 80).
         Dim bCropped As New Bitmap(CInt(w), CInt(h))
         Dim g As Graphics = Graphics.FromImage(bCropped)
-        g.DrawImageUnscaled(_image, New Rectangle(-x, -y, w, h))
+        g.DrawImage(_image, New Rectangle(0, 0, w, h), New Rectangle(x, y, w, h), GraphicsUnit.Pixel)
         Return bCropped
     End Function
 End Class

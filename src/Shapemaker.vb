@@ -102,15 +102,15 @@ Friend Class Shapemaker
                             ' currentSel is set before the controls below change, so their change
                             ' handlers act on this element.
                             currentSel = c
-                            ' The colour buttons are updated before the check boxes, because the
-                            ' check box handlers copy the button colours into currentSel.
+                            ' The colour buttons and the border width are updated before the
+                            ' check boxes, because the check box handlers copy them into currentSel.
                             butBackColor.BackColor = currentSel.FillColor
                             butBordColor.BackColor = currentSel.BorderColor
+                            nupdBorderSize.Value = currentSel.BorderSize
+                            butGrad2Color.BackColor = currentSel.Grad2Color
                             chkBorderSize.Checked = currentSel.Border
                             chkFillColor.Checked = currentSel.Fill
-                            nupdBorderSize.Value = currentSel.BorderSize
                             chkGradient.Checked = currentSel.HasGradient
-                            butGrad2Color.BackColor = currentSel.Grad2Color
                             ' The combo items are in the same order as GradDir, so the stored
                             ' direction serves as the index.
                             cboDir.SelectedIndex = currentSel.GradDirection
@@ -179,7 +179,6 @@ Friend Class Shapemaker
                     newIndex = pts.IndexOf(nPoint)
                     Exit Sub
                 End If
-                pts(newIndex) = nPoint
                 pts.Add(nPoint)
                 lstPoints.Items.Add(nPoint.ToString)
                 newIndex = pts.IndexOf(nPoint)
@@ -810,11 +809,11 @@ Friend Class Shapemaker
             If cso.ShowDialog = DialogResult.OK Then
                 Dim css As New CSSerializable
                 cplxShape = css.GetComplexShape(cso.FileNAme)
-                CShapeCanvas1.Size = cplxShape.Size
-                ' With a DropDownList style, setting Text selects the matching entry. That fires
-                ' SelectedIndexChanged, which resizes the canvas again with the 2-pixel margin. If
-                ' no entry matches, the canvas keeps the exact saved size.
+                ' The canvas gets the saved size with the 2-pixel margin that butFinalize takes off.
+                CShapeCanvas1.Size = cplxShape.Size + New Size(2, 2)
+                ' With a DropDownList style, setting Text selects the matching entry, if any.
                 cboCanvasSize.Text = cplxShape.Size.Width & "x" & cplxShape.Size.Height
+                CShapeCanvas1.Invalidate()
             End If
             ' The dialog reference is released whether or not a file was chosen.
             cso = Nothing

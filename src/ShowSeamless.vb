@@ -96,6 +96,7 @@ Public Class ShowSeamless
     Private Sub cboZoomSource_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboZoomSource.SelectedIndexChanged
         ' Passes the whole percentage, such as 25, not a fraction.
         SeamLimier1.Zoom(CInt(cboZoomSource.Text))
+        tCanvas.Invalidate()
 
     End Sub
 
@@ -183,7 +184,7 @@ Public Class ShowSeamless
 
         End If
         If saveFileDialog1.ShowDialog() = DialogResult.OK Then
-            im.Save(saveFileDialog1.FileName)
+            im.Save(saveFileDialog1.FileName, If(_istransparent, Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
         End If
     End Sub
 

@@ -3,10 +3,11 @@
 ''' </summary>
 Public Class CanvasTests
     <Fact>
-    Sub New_MakesAnEmptyCanvasOfTheChosenSize_EditSizeKeepsTheLayers()
+    Sub New_MakesAnEmptyUnmodifiedCanvasOfTheChosenSize_EditSizeKeepsTheLayers()
         Dim f = Started()
         f.layerCont.AddLayer(New Layer(New Circle With {.Name = "c"}))
-        f.Canvas1.Modified = False
+        ' The modified pattern is not saved.
+        Answer("No")
         WhenShown(Of PatternSize)(Sub(d)
                                       d.cboSize.SelectedItem = "256x256"
                                       d.butOK.PerformClick()
@@ -15,6 +16,7 @@ Public Class CanvasTests
         Assert.Equal(New Size(256, 256), f.Canvas1.ImageSize)
         Assert.Empty(f.Canvas1.Shapes)
         Assert.Equal(0, f.layerCont.Controls.Count)
+        Assert.False(f.Canvas1.Modified)
 
         f.layerCont.AddLayer(New Layer(New Circle With {.Name = "c"}))
         WhenShown(Of PatternSize)(Sub(d)
@@ -41,17 +43,26 @@ Public Class CanvasTests
     End Sub
 
     <Fact>
-    Sub Export_WritesTheCanvasAsATransparentPng()
+    Sub Export_WritesAnOpaqueCanvasAsJpegAndATransparentOneAsPng()
         Dim f = Started()
         f.layerCont.AddLayer(New Layer(New Rect With {.Name = "r"}))
+        Dim export = Function(name As String)
+                         Dim file = Path.Combine(Path.GetTempPath(), name)
+                         IO.File.Delete(file)
+                         ChooseFile(file)
+                         Run(f, "ExportToolStripMenuItem_Click")
+                         Return New Bitmap(file)
+                     End Function
+        Using b = export("pd-export.jpg")
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, b.RawFormat.Guid)
+        End Using
+
         f.chkTransparent.Checked = True
-        Dim file = Path.Combine(Path.GetTempPath(), "pd-export.png")
-        IO.File.Delete(file)
-        ChooseFile(file)
-        Run(f, "ExportToolStripMenuItem_Click")
-        Using b As New Bitmap(file)
+        Using b = export("pd-export.png")
+            Assert.Equal(Imaging.ImageFormat.Png.Guid, b.RawFormat.Guid)
             Assert.Equal(f.Canvas1.ImageSize, b.Size)
             Assert.Equal(Snapshot(f.Canvas1.FinalImage), Snapshot(b))
+            Assert.Equal(0, b.GetPixel(34, 34).A)
         End Using
     End Sub
 End Class

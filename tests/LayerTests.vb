@@ -77,6 +77,49 @@ Public Class LayerTests
     End Sub
 
     <Fact>
+    Sub ArcEditor_AltOffsetMovesTheAlternateRowsAndIsShownAgainOnSelection()
+        Dim f = Started()
+        Dim a As New Arc With {.Name = "a"}
+        f.layerCont.AddLayer(New Layer(New Arc With {.Name = "other"}))
+        f.layerCont.AddLayer(New Layer(a))
+        Dim before = Snapshot(f.Canvas1.FinalImage)
+        f.ArcParameters1.nupdAltOffsetX.Value = 30
+        Assert.Equal(30, a.DOffsetX)
+        Assert.NotEqual(before, Snapshot(f.Canvas1.FinalImage))
+
+        CType(f.layerCont.Controls(0), Layer).Selected = True
+        Assert.Equal(0, f.ArcParameters1.nupdAltOffsetX.Value)
+        CType(f.layerCont.Controls(1), Layer).Selected = True
+        Assert.Equal(30, f.ArcParameters1.nupdAltOffsetX.Value)
+    End Sub
+
+    <Fact>
+    Sub ImageEditor_FlipsMirrorTheAddedPicture()
+        Dim file = Path.Combine(Path.GetTempPath(), "pd-corner.png")
+        Using b As New Bitmap(100, 100), g = Graphics.FromImage(b)
+            g.Clear(Color.Blue)
+            g.FillRectangle(Brushes.Red, 0, 0, 50, 50)
+            b.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        Dim f = Started()
+        WhenShown(Of SelectShape)(Sub(d)
+                                      d.ComboBox1.SelectedIndex = 6
+                                      d.TextBox1.Text = "corner"
+                                      d.LoadPicture(file)
+                                      d.butOK.PerformClick()
+                                  End Sub)
+        Run(f, "Button1_Click")
+        Dim s = f.Canvas1.Shapes.Single
+        Dim before = Snapshot(f.Canvas1.FinalImage)
+        Run(f.ImageParameters1, "butFlipVert_Click")
+        Assert.Equal(Color.Blue.ToArgb, CType(s.Image, Bitmap).GetPixel(10, 10).ToArgb)
+        Assert.Equal(Color.Red.ToArgb, CType(s.Image, Bitmap).GetPixel(90, 10).ToArgb)
+        Assert.NotEqual(before, Snapshot(f.Canvas1.FinalImage))
+        Run(f.ImageParameters1, "butFlipHor_Click")
+        Assert.Equal(Color.Red.ToArgb, CType(s.Image, Bitmap).GetPixel(90, 90).ToArgb)
+    End Sub
+
+    <Fact>
     Sub Layers_HideRenameMoveDuplicateAndDelete()
         Dim f = Started()
         Dim r As New Rect With {.Name = "r", .FillColor = Color.Red, .LineColor = Color.Red}

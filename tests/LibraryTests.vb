@@ -18,6 +18,38 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Sub ShapeMaker_ContinuousDragTakesEachPointOnce_SelectingAnElementKeepsItsStyle()
+        Dim s As New Shapemaker
+        s.Show()
+        Run(s, "butnewShape_Click")
+        s.chkContinuous.Checked = True
+        Dim drag = {New Point(30, 200), New Point(40, 215), New Point(55, 230), New Point(70, 240), New Point(90, 235), New Point(100, 210)}
+        Run(s, "Panel1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, drag(0).X, drag(0).Y, 0))
+        For Each p In drag.Skip(1)
+            Run(s, "Panel1_MouseMove", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 0, p.X, p.Y, 0))
+        Next
+        Run(s, "Panel1_MouseUp", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 100, 210, 0))
+        Assert.Equal(drag, CType(Field(s, "pts"), List(Of Point)))
+        Assert.Equal(drag.Select(Function(p) p.ToString), s.lstPoints.Items.Cast(Of String))
+
+        s.chkBorderSize.Checked = True
+        s.nupdBorderSize.Value = 6
+        s.chkGradient.Checked = True
+        s.butGrad2Color.BackColor = Color.Blue
+        Run(s, "butSaveThis_Click")
+        s.nupdBorderSize.Value = 1
+        s.butGrad2Color.BackColor = Color.Yellow
+        s.chkTrackMouse.Checked = False
+        Run(s, "butEditShape_Click")
+        Run(s, "Panel1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 60, 225, 0))
+        Dim element = CType(Field(s, "cplxShape"), ComplexShape).CShapes.Single
+        Assert.True(element.Selected)
+        Assert.Equal(6, element.BorderSize)
+        Assert.Equal(Color.Blue.ToArgb, element.Grad2Color.ToArgb)
+        Assert.Equal(6, s.nupdBorderSize.Value)
+    End Sub
+
+    <Fact>
     Sub ShapeMaker_SavesTwoElementsWhereTheShapesTabAndItsOpenFindThem()
         Dim shapes = Path.Combine(Content, "Custom Shapes")
         For Each old In {"Editable/star.cshp", "Images/star.png", "Images/star_thumb.png"}
@@ -58,6 +90,11 @@ Public Class LibraryTests
         Run(again, "butOpenShape_Click")
         Assert.NotNull(preview)
         Dim opened = CType(Field(again, "cplxShape"), ComplexShape)
+        ' Saved again, it keeps its size.
+        Dim size = opened.Size
+        Assert.Equal(size + New Size(2, 2), again.CShapeCanvas1.Size)
+        Run(again, "butFinalize_Click")
+        Assert.Equal(size, opened.Size)
         Assert.Equal(2, opened.CShapes.Count)
         Assert.Equal({New Point(10, 10), New Point(100, 10), New Point(50, 90), New Point(10, 10)}, opened.CShapes(0).Points)
         Assert.True(opened.CShapes(0).Fill)

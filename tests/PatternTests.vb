@@ -56,10 +56,38 @@ Public Class PatternTests
         Assert.Equal(Snapshot(f.Canvas1.FinalImage), Snapshot(g.Canvas1.FinalImage))
         Assert.False(g.Canvas1.Modified)
 
-        ' Save goes back to the file that was opened, with no dialog.
+        ' Ctrl+S saves back to the file that was opened, with no dialog.
         g.Canvas1.Shapes(0).OffsetY = 70
-        Run(g, "SavePatternToolStripMenuItem_Click")
+        Run(g, "MainForm_KeyDown", g, New KeyEventArgs(Keys.Control Or Keys.S))
         Assert.Contains("<offsety>70</offsety>", IO.File.ReadAllText(file))
+    End Sub
+
+    <Fact>
+    Sub SaveAfterNew_AsksForAFile_ATransparentPatternReopensTicked()
+        Dim first = Path.Combine(Path.GetTempPath(), "pd-first.pd1")
+        Dim second = Path.Combine(Path.GetTempPath(), "pd-second.pd1")
+        IO.File.Delete(first)
+        IO.File.Delete(second)
+        Dim f = Started()
+        f.layerCont.AddLayer(New Layer(New Circle With {.Name = "c"}))
+        f.chkTransparent.Checked = True
+        ChooseFile(first)
+        Run(f, "SavePatternToolStripMenuItem_Click")
+        Dim saved = IO.File.ReadAllText(first)
+
+        WhenShown(Of PatternSize)(Sub(d) d.butOK.PerformClick())
+        Run(f, "NewToolStripMenuItem_Click")
+        f.layerCont.AddLayer(New Layer(New Rect With {.Name = "r"}))
+        ChooseFile(second)
+        Run(f, "SavePatternToolStripMenuItem_Click")
+        Assert.Equal(saved, IO.File.ReadAllText(first))
+        Assert.Contains("<name>r</name>", IO.File.ReadAllText(second))
+
+        Dim g = Started()
+        Run(g, "OpenPattern", first)
+        Assert.True(g.Canvas1.IsTransparent)
+        Assert.True(g.chkTransparent.Checked)
+        Assert.False(g.butBackColor.Enabled)
     End Sub
 
     <Fact>

@@ -2,22 +2,32 @@
 ''' Job 12: the seamless preview's marked tile, saved alone and as columns by rows.
 ''' </summary>
 Public Class SeamlessTests
+    ''' <summary>
+    ''' Drags a handle by (d, d) pixels, in small steps as a mouse does.
+    ''' </summary>
+    Private Shared Sub Drag(handle As Control, d As Integer)
+        Run(handle, "Handle_MouseDown", handle, New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0))
+        For i = 1 To Math.Abs(d) \ 3
+            Run(handle, "Handle_MouseMove", handle, New MouseEventArgs(MouseButtons.Left, 0, 4 + Math.Sign(d) * 3, 4 + Math.Sign(d) * 3, 0))
+        Next
+    End Sub
+
     <Fact>
-    Sub MarkedTile_IsSavedAloneAndAsColumnsByRows()
+    Sub MarkedTile_IsTheMarkedRegionSavedAloneAndAsColumnsByRows()
         Dim f = Started()
         f.layerCont.AddLayer(New Layer(New Circle With {.Name = "c"}))
         Dim ss As New ShowSeamless(CType(f.Canvas1.FinalImage.Clone, Image), False, f.Canvas1)
         ss.Show()
-        ' Drag the bottom-right handle 24 pixels up and left, in small steps as a mouse does.
-        Dim corner = ss.SeamLimier1.Controls(4)
-        Dim whole = Size.Round(ss.SeamLimier1.GetMarkedSize)
-        Run(corner, "Handle_MouseDown", corner, New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0))
-        For i = 1 To 8
-            Run(corner, "Handle_MouseMove", corner, New MouseEventArgs(MouseButtons.Left, 0, 1, 1, 0))
-        Next
-        Dim tile = ss.SeamLimier1.GetMarkedImage
+        Assert.Equal(Snapshot(f.Canvas1.FinalImage), Snapshot(ss.SeamLimier1.GetMarkedImage))
+
         ' The source shows at 25 %, so 24 pixels of marking are 96 of the pattern.
-        Assert.Equal(whole - New Size(96, 96), tile.Size)
+        Drag(ss.SeamLimier1.Controls(0), 24)
+        Dim region = CType(f.Canvas1.FinalImage, Bitmap).Clone(New Rectangle(96, 96, 416, 416), Imaging.PixelFormat.Format32bppArgb)
+        Assert.Equal(Snapshot(region), Snapshot(ss.SeamLimier1.GetMarkedImage))
+
+        Drag(ss.SeamLimier1.Controls(4), -24)
+        Dim tile = ss.SeamLimier1.GetMarkedImage
+        Assert.Equal(New Size(320, 320), tile.Size)
         Assert.Equal(Size.Round(ss.SeamLimier1.GetMarkedSize), tile.Size)
 
         Dim alone = Path.Combine(Path.GetTempPath(), "pd-tile.jpg")
@@ -25,6 +35,7 @@ Public Class SeamlessTests
         ChooseFile(alone)
         Run(ss, "butSave_Click")
         Using b As New Bitmap(alone)
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, b.RawFormat.Guid)
             Assert.Equal(tile.Size, b.Size)
         End Using
 

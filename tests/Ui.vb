@@ -47,6 +47,14 @@ Module Ui
     End Sub
 
     ''' <summary>
+    ''' Presses the button with this text in the next message box.
+    ''' </summary>
+    Sub Answer(button As String)
+        WhenShown(Of Form)(Sub(d) d.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick(),
+                           Function(d) d.GetType().Name = "MessageBoxForm")
+    End Sub
+
+    ''' <summary>
     ''' Types a file name into the next file dialog and presses Save or Open.
     ''' </summary>
     Sub ChooseFile(fileName As String)
