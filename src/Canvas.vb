@@ -187,10 +187,7 @@ Public Class Canvas
         currentZoom = pct
         ' For example, a 512x512 image at 150 percent makes the control 768x768.
         Me.Size = New Size(Me.ImageSize.Width * pct / 100, Me.ImageSize.Height * pct / 100)
-
-        If _drawImage IsNot Nothing Then
-            Me.Invalidate()
-        End If
+        Me.Invalidate()
     End Sub
 
 End Class

@@ -152,8 +152,9 @@ Public Class SeamLimier
         End If
         Dim x As Single = (_resizeHandles(0).Left) / currentZoom
         Dim y As Single = (_resizeHandles(0).Top) / currentZoom
-        Dim w As Single = (_resizeHandles(4).Right - _resizeHandles(0).Left) / currentZoom
-        Dim h As Single = (_resizeHandles(4).Bottom - _resizeHandles(0).Top) / currentZoom
+        Dim marked As SizeF = GetMarkedSize()
+        Dim w As Single = marked.Width
+        Dim h As Single = marked.Height
 
         ' This is a new Bitmap on every call. The original's pixel (x, y) goes to (0, 0). Handle 0
         ' at (10, 20) with zoom 0.25 gives (40, 80).

@@ -105,4 +105,3 @@ Module Ui
         Return fileName
     End Function
 End Module
-
