@@ -41,21 +41,34 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub HelpSupport_HandsTheAddressToTheDesktopsOpener()
+    Sub HelpSupportAndContents_HandTheAddressAndTheShippedManualToTheDesktopsOpener()
         Dim bin = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "pd-opener")).FullName
         Dim asked = Path.Combine(bin, "asked.txt")
-        File.Delete(asked)
         File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > '" & asked & "'" & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
         Dim oldPath = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
+        Dim handed = Function(act As Action) As String
+                         File.Delete(asked)
+                         act()
+                         For i = 1 To 100
+                             If File.Exists(asked) AndAlso File.ReadAllText(asked) <> "" Then Exit For
+                             Thread.Sleep(50)
+                         Next
+                         Return File.ReadAllText(asked).TrimEnd()
+                     End Function
         Try
-            Run(Started(), "SupportToolStripMenuItem_Click")
-            For i = 1 To 100
-                If File.Exists(asked) AndAlso File.ReadAllText(asked) <> "" Then Exit For
-                Thread.Sleep(50)
-            Next
-            Assert.StartsWith("https://", File.ReadAllText(asked))
+            Assert.StartsWith("https://", handed(Sub() Run(Started(), "SupportToolStripMenuItem_Click")))
+            ' Contents looks next to the running executable, so the program itself is started from
+            ' the build of src, on a display of its own, and Help > Contents is clicked in its window
+            ' until the opener is called; the splash screen holds the window for the first seconds.
+            Dim exe = New Uri(GetType(MainForm).Assembly.CodeBase).LocalPath.Replace("/tests/bin/", "/src/bin/")
+            File.WriteAllText(Path.Combine(bin, "contents.sh"), "mono '" & exe & "' & for i in $(seq 30); do sleep 1; " &
+                "xdotool search --onlyvisible --pid $! --name '^Pattern Designer$' mousemove --window %1 128 13 click 1 sleep 0.5 mousemove --window %1 174 35 click 1; " &
+                "[ -s '" & asked & "' ] && break; done; kill $!" & vbLf)
+            Dim manual = handed(Sub() Process.Start("xvfb-run", "-a sh " & Path.Combine(bin, "contents.sh")).WaitForExit())
+            Assert.EndsWith("PatternDesigner Manual v1.0.4.pdf", manual)
+            Assert.Equal("%PDF-", File.ReadAllText(manual).Substring(0, 5))
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
