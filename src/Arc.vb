@@ -49,13 +49,17 @@ Public Class Arc
         Dim tempGraphic As Graphics = Graphics.FromImage(tempItm)
         ' A white fill gives an opaque background. The thumbnail is later saved as JPEG, which has
         ' no transparency.
-        tempGraphic.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, tempItm.Width, tempItm.Height))
+        tempGraphic.FillRectangle(Brushes.White, New Rectangle(0, 0, tempItm.Width, tempItm.Height))
         'draw
         Draw(tempGraphic, tempItm.Size)
         ' set the thumbnail
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         _thumbnail = New Bitmap(36, 36)
-        Graphics.FromImage(_thumbnail).DrawImage(tempItm, New Rectangle(0, 0, 36, 36))
+        Using t = Graphics.FromImage(_thumbnail)
+            t.DrawImage(tempItm, New Rectangle(0, 0, 36, 36))
+        End Using
         tempGraphic.Dispose()
+        tempItm.Dispose()
         ' Raised only after _thumbnail holds the new image, so handlers read the new one.
         RaiseEvent ThumbnailChanged(Me)
     End Sub
@@ -115,7 +119,7 @@ Public Class Arc
         Set(ByVal value As Single)
             _heigth = value
             _actHeight = value  'record unscaled Height
-            RaiseEvent PropertyChanged(Me)
+            Scale = _scalePct
         End Set
     End Property
     ''' <summary>
@@ -266,11 +270,9 @@ Public Class Arc
     ''' <summary>
     ''' get a string representation of this instance
     ''' </summary>
-    Public ReadOnly Property ToString As String
-        Get
-            Return _name
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        Return _name
+    End Function
     ''' <summary>
     ''' thumbnail associated with the instance
     ''' </summary>
@@ -348,7 +350,7 @@ Public Class Arc
     ''' Graphics.
     ''' </summary>
     Sub Draw(ByVal g As Graphics, ByVal canvSize As Size) Implements IShape.Draw
-        Dim pen As New Pen(New SolidBrush(LineColor), LineWidth) ' set pen
+        Dim pen As New Pen(LineColor, LineWidth) ' set pen
         'draw rotated ARC
         Dim y As Single = OffsetY
         Dim pt As Point = New Point(OffsetX, OffsetY)
@@ -417,6 +419,7 @@ Public Class Arc
 
             y += GapY + Height
         End While
+        pen.Dispose()
     End Sub
 
     Function Clone() As IShape Implements IShape.Clone
@@ -427,14 +430,15 @@ Public Class Arc
             .OffsetY = Me.OffsetY,
             .GapX = Me.GapX,
             .GapY = Me.GapY,
-            .Height = Me.Height,
-            .Width = Me.Width,
+            .Height = Me.ActHeight,
+            .Width = Me.ActWidth,
             .Name = Me.Name & "- Copy",
             .RotateAngle = Me.RotateAngle,
             .SweepAngle = Me.SweepAngle,
-             .LineWidth = Me.LineWidth,
+             .LineWidth = Me.ActLineWidth,
             .LineColor = Me.LineColor,
-            .IsVisible = Me.IsVisible}
+            .IsVisible = Me.IsVisible,
+            .Scale = Me.Scale}
         ' Angles are copied before RotateRandom is set, so the list is not empty and the setter
         ' keeps it. The copy therefore draws the same rotations.
         tempShp.RandomAngles.AddRange(Me.RandomAngles.ToArray()) ' copy  random generated angles list
@@ -459,7 +463,7 @@ Public Class Arc
             ' Restoring the sizes and then applying Scale gives back the drawn sizes. Numbers use
             ' the current culture's format, and the colour is a signed ARGB integer.
             strb = "<shape type=" & Chr(34) & "arc" & Chr(34) & ">
-<name>" & Name & "</name>
+<name>" & Security.SecurityElement.Escape(Name) & "</name>
 <thumbnail>" & GetThumbnailSTring() & "</thumbnail>
 <width>" & ActWidth & "</width>
 <height>" & ActHeight & "</height>

@@ -110,6 +110,7 @@ Public Class ArcParameters
         butGenRandom.Visible = chkRandom.Checked
         nupdAngle.Visible = Not chkRandom.Checked
         Label6.Visible = Not chkRandom.Checked
+        If initialize Then Return
         curLine.RotateRandom = chkRandom.Checked
         RaiseEvent PropertyChanged(curLine)
     End Sub

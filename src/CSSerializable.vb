@@ -25,6 +25,7 @@ Friend Class CSSerializable
             Dim xmlDoc As New XmlDocument
             Dim xmlDeclaration As XmlDeclaration
             xmlDeclaration = xmlDoc.CreateXmlDeclaration("1.0", "UTF-8", Nothing)
+            xmlDoc.AppendChild(xmlDeclaration)
 
             Dim xmlRoot As XmlElement
             Dim xmlNode As XmlNode

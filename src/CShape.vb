@@ -197,31 +197,36 @@ Public Class CShape
                     Case GradDir.RightToLeft
                         Angle = 180
                     Case GradDir.LTtoRB
-                        Angle = 225
-                    Case GradDir.RBtoLT
                         Angle = 45
+                    Case GradDir.RBtoLT
+                        Angle = 225
                     Case GradDir.RTtoLB
-                        Angle = -45
-                    Case GradDir.LBtoRT
                         Angle = 135
+                    Case GradDir.LBtoRT
+                        Angle = -45
                     Case GradDir.TopToBottom
-                        Angle = -90
-                    Case GradDir.BottomtoTop
                         Angle = 90
+                    Case GradDir.BottomtoTop
+                        Angle = -90
                 End Select
 
                 ' The brush runs from Grad2Color to FillColor, with the angle in degrees clockwise
                 ' from the x-axis. For example, LeftToRight gives 0, so Grad2Color is on the left.
                 ' Path is rebuilt on every read.
+                If gradBrush IsNot Nothing Then gradBrush.Dispose()
                 gradBrush = New Drawing2D.LinearGradientBrush(Path.GetBounds, _grad2Color, _fillColor, Angle)
 
                 g.FillPath(gradBrush, Path)
             Else
-                g.FillPath(FillBrush, Path)
+                Using br As Brush = FillBrush
+                    g.FillPath(br, Path)
+                End Using
             End If
         End If
         If Me.Border Then
-            g.DrawPath(New Pen(BorderColor, BorderSize), Path)
+            Using p As New Pen(BorderColor, BorderSize)
+                g.DrawPath(p, Path)
+            End Using
         End If
 
     End Sub

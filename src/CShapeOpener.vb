@@ -55,6 +55,7 @@ Friend Class CShapeOpener
     Private Sub lstCustShapes_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstCustShapes.SelectedIndexChanged
         Try
             If lstCustShapes.SelectedIndex = -1 Then Return
+            If picCShape.Image IsNot Nothing Then picCShape.Image.Dispose()
             picCShape.Image = Nothing
             ' Previews are read from an Images folder that sits beside the shapes folder, not
             ' inside it.

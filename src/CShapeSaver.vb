@@ -7,8 +7,8 @@ Friend Class CShapeSaver
     Private Sub butOK_Click(sender As Object, e As EventArgs) Handles butOK.Click
         ' A blank name leaves the dialog open.
         If TextBox1.Text.Trim = "" Then Exit Sub
-        ' List items are names without extension, and the match is exact and case-sensitive.
-        If lstCustShapes.Items.Contains(TextBox1.Text.Trim) Then
+        ' List items are names without extension. The match ignores case, as Windows' file names do.
+        If lstCustShapes.Items.Cast(Of String).Contains(TextBox1.Text.Trim, StringComparer.OrdinalIgnoreCase) Then
             If MsgBox("The file already exists, do you want to overwrite?", vbQuestion + vbYesNo) = MsgBoxResult.No Then Exit Sub
         End If
         _fileName = TextBox1.Text.Trim & ".cshp"
@@ -60,6 +60,7 @@ Friend Class CShapeSaver
     Private Sub lstCustShapes_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstCustShapes.SelectedIndexChanged
         Try
             If lstCustShapes.SelectedIndex = -1 Then Exit Sub
+            If picCShape.Image IsNot Nothing Then picCShape.Image.Dispose()
             picCShape.Image = Nothing
             ' Previews sit in an Images folder beside the shapes folder, e.g. pth C:\Data\Shapes
             ' gives C:\Data\Images\name.png.

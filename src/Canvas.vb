@@ -17,7 +17,7 @@ Public Class Canvas
     Dim defaultIMgSize As Size = New Size(512, 512)
     Public Sub New()
 
-        Me.SetStyle(ControlStyles.SupportsTransparentBackColor Or DoubleBuffered, True)
+        Me.SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer, True)
 
         _drawImage = New Bitmap(defaultIMgSize.Width, defaultIMgSize.Height)
         gImg = Graphics.FromImage(_drawImage)
@@ -32,6 +32,7 @@ Public Class Canvas
         ' leaving any older Graphics bound to the previous bitmap.
         ' Under Mono, MakeTransparent replaces the bitmap's pixels beneath any Graphics already made
         ' from it, so it comes first.
+        If gImg IsNot Nothing Then gImg.Dispose()
         If _isTransparent Then _drawImage.MakeTransparent()
         gImg = Graphics.FromImage(_drawImage)
         If _isTransparent Then
@@ -100,6 +101,7 @@ Public Class Canvas
         If index < Me.Shapes.Count - 1 Then
             Me.Shapes.RemoveAt(index)
             Me.Shapes.Insert(index + 1, s)
+            Modified = True
             ReDrawImage()
         End If
 
@@ -111,6 +113,7 @@ Public Class Canvas
         If index <> 0 Then
             Me.Shapes.RemoveAt(index)
             Me.Shapes.Insert(index - 1, s)
+            Modified = True
             ReDrawImage()
         End If
 

@@ -37,7 +37,7 @@ Public Class Circle
     Private _actWidth As Object = 30
 
     Public Sub Draw(g As Graphics, canvSize As Size) Implements IShape.Draw
-        Dim p As New Pen(New SolidBrush(LineColor), LineWidth)
+        Dim p As New Pen(LineColor, LineWidth)
 
 
         Dim aoffsety = OffsetY
@@ -92,7 +92,9 @@ Public Class Circle
                 End If
 
                 If FillColor <> Color.Transparent Then
-                    g.FillEllipse(New SolidBrush(FillColor), New Rectangle(New Point(-Width / 2, -Height / 2), New Size(Width, Height)))
+                    Using br As New SolidBrush(FillColor)
+                        g.FillEllipse(br, New Rectangle(New Point(-Width / 2, -Height / 2), New Size(Width, Height)))
+                    End Using
                     g.DrawEllipse(p, New Rectangle(New Point(-Width / 2, -Height / 2), New Size(Width, Height)))
                 Else
                     g.DrawEllipse(p, New Rectangle(New Point(-Width / 2, -Height / 2), New Size(Width, Height)))
@@ -111,11 +113,12 @@ Public Class Circle
             End While
             aoffsety = aoffsety + GapY + Height
         End While
+        p.Dispose()
     End Sub
 
     Public Function Clone() As IShape Implements IShape.Clone
-        ' Scale is not copied, so the copy keeps the default of 100.
-        Dim s As New Circle With {.DOffsetX = DOffsetX, .DOffsetY = DOffsetY, .FillColor = FillColor, .OffsetX = OffsetX, .OffsetY = OffsetY, .GapX = GapX, .GapY = GapY, .Height = Height, .Width = Width, .Name = Me.Name & "- Copy", .RotateAngle = Me.RotateAngle, .LineWidth = Me.LineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible}
+        ' The unscaled sizes are copied, and Scale last, so the copy scales as this shape does.
+        Dim s As New Circle With {.DOffsetX = DOffsetX, .DOffsetY = DOffsetY, .FillColor = FillColor, .OffsetX = OffsetX, .OffsetY = OffsetY, .GapX = GapX, .GapY = GapY, .Height = ActHeight, .Width = ActWidth, .Name = Me.Name & "- Copy", .RotateAngle = Me.RotateAngle, .LineWidth = Me.ActLineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible, .Scale = Scale}
         ' The angles are copied before RotateRandom is set, so the setter finds a non-empty list
         ' and does not make a new set.
         s.RandomAngles.AddRange(RandomAngles.ToArray)
@@ -132,7 +135,7 @@ Public Class Circle
         Try
             ' Sizes and line width are written unscaled, together with the scale. Colours are
             ' written as ARGB integers.
-            result = "<shape type=" & Chr(34) & "circle" & Chr(34) & ">" & vbNewLine & "<name>" & Me.Name & "</name>" & vbNewLine & "<thumbnail>" & GetThumbnailSTring() & "</thumbnail>" &
+            result = "<shape type=" & Chr(34) & "circle" & Chr(34) & ">" & vbNewLine & "<name>" & Security.SecurityElement.Escape(Me.Name) & "</name>" & vbNewLine & "<thumbnail>" & GetThumbnailSTring() & "</thumbnail>" &
                 vbNewLine & "<width>" & Me.ActWidth & "</width>" & vbNewLine & "<height>" & Me.ActHeight & "</height>" & vbNewLine &
                 "<offsetx>" & Me.OffsetX & "</offsetx>" & vbNewLine & "<offsety>" & Me.OffsetY & "</offsety>" & vbNewLine &
                 "<altoffsetx>" & Me.DOffsetX & "</altoffsetx>" & vbNewLine & "<altoffsety>" & Me.DOffsetY & "</altoffsety>" & vbNewLine &
@@ -355,12 +358,9 @@ Public Class Circle
             RaiseEvent NameChanged(Me)
         End Set
     End Property
-    Public ReadOnly Property ToString As String
-        Get
-            Return _name
-        End Get
-
-    End Property
+    Public Overrides Function ToString() As String
+        Return _name
+    End Function
     Public Property Thumbnail As Image Implements IShape.Thumbnail
         Get
             Return _thumbnail
@@ -380,10 +380,14 @@ Public Class Circle
         Dim br As New SolidBrush(Color.White)
         g.FillRectangle(br, New Rectangle(0, 0, b.Width, b.Height))
         Draw(g, b.Size)
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         Me._thumbnail = New Bitmap(36, 36)
         Dim gi As Graphics = Graphics.FromImage(_thumbnail)
         gi.DrawImage(b, New Rectangle(0, 0, 36, 36))
         g.Dispose()
+        gi.Dispose()
+        br.Dispose()
+        b.Dispose()
         RaiseEvent ThumbnailChanged(Me)
     End Sub
 

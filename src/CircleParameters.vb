@@ -30,8 +30,8 @@ Public Class CircleParameters
             nupdRad1.Value = .ActWidth
             nupdRad2.Value = .ActHeight
             butFillColor.BackColor = .FillColor
-            ' Changing Checked runs chkRandom_CheckedChanged, which does not check the flag and so
-            ' also raises PropertyChanged.
+            ' Changing Checked runs chkRandom_CheckedChanged, which only shows or hides the angle
+            ' controls while the flag is set.
             chkRandom.Checked = .RotateRandom
             nupdScale.Value = .Scale
         End With
@@ -108,6 +108,7 @@ Public Class CircleParameters
         butGenRandom.Visible = chkRandom.Checked
         nupdAngle.Visible = Not chkRandom.Checked
         Label6.Visible = Not chkRandom.Checked
+        If initialize Then Return
         curLine.RotateRandom = chkRandom.Checked
         RaiseEvent PropertyChanged(curLine)
     End Sub

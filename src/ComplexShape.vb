@@ -98,7 +98,7 @@ Public Class ComplexShape
     ''' The final path is rebuilt here so that Width and Height follow the move.
     ''' </summary>
     Public Sub ShiftPoints(deltaPoint As Point)
-        _finPath = Nothing
+        If _finPath IsNot Nothing Then _finPath.Dispose()
         _finPath = New Drawing2D.GraphicsPath
 
         For Each cshp As CShape In _cshapes

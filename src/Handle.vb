@@ -66,7 +66,7 @@ Public Class Handle
             Case 1
                 Me.Location = New Point(par.Width / 2 - midPt, 0)
             Case 2
-                Me.Location = New Point(par.Width - Me.Width, 0)
+                Me.Location = New Point(par.Width - Me.Width - 1, 0)
             Case 3
                 Me.Location = New Point(par.Width - Me.Width - 1, par.Height / 2 - midPt)
             Case 4
@@ -87,16 +87,17 @@ Public Class Handle
             Dim p As Point = e.Location
             ' Each branch below moves the grip and returns without raising LocationChanged, so the
             ' other grips and the red box are not updated for this move.
-            If e.X >= par.Width Then
+            ' e is grip-local, so the grip's own place is added to compare the pointer with the parent.
+            If Left + e.X >= par.Width Then
                 CType(sender, Control).Left = par.Width - 8
                 Exit Sub
-            ElseIf e.X <= 0 Then
+            ElseIf Left + e.X <= 0 Then
                 CType(sender, Control).Left = 0
                 Exit Sub
-            ElseIf e.Y >= par.Height Then
+            ElseIf Top + e.Y >= par.Height Then
                 CType(sender, Control).Top = par.Height - 8
                 Exit Sub
-            ElseIf e.Y <= 0 Then
+            ElseIf Top + e.Y <= 0 Then
                 CType(sender, Control).Top = 0
                 Exit Sub
             End If

@@ -21,8 +21,8 @@ Public Class ImageParameters
             ' These are loaded from ActWidth and ActHeight, but edits write Width and Height.
             nupdRad1.Value = .ActWidth
             nupdRad2.Value = .ActHeight
-            ' chkRandom_CheckedChanged does not test initialize, so this line writes RotateRandom
-            ' back and raises PropertyChanged whenever the checked state changes.
+            ' While initialize is set, chkRandom_CheckedChanged only shows or hides the angle
+            ' controls.
             chkRandom.Checked = .RotateRandom
             nupdScale.Value = .Scale
         End With
@@ -74,6 +74,7 @@ Public Class ImageParameters
         ' shows.
         nupdAngle.Visible = Not chkRandom.Checked
         Label6.Visible = Not chkRandom.Checked
+        If initialize Then Exit Sub
         curLine.RotateRandom = chkRandom.Checked
         RaiseEvent PropertyChanged(curLine)
     End Sub

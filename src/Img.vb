@@ -33,12 +33,15 @@ Public Class Img
         Dim b As New Bitmap(500, 500)
         Dim g As Graphics
         g = Graphics.FromImage(b)
-        g.FillRectangle(New SolidBrush(Color.White), (New Rectangle(0, 0, b.Width, b.Height)))
+        g.FillRectangle(Brushes.White, (New Rectangle(0, 0, b.Width, b.Height)))
         Draw(g, b.Size)
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         _thumbnail = CType(New Bitmap(CInt(36), CInt(36)), Bitmap)
         Dim i As Graphics = Graphics.FromImage(_thumbnail)
         i.DrawImage(b, New Rectangle(0, 0, 36, 36))
         g.Dispose()
+        i.Dispose()
+        b.Dispose()
         RaiseEvent ThumbnailChanged(Me)
     End Sub
 
@@ -216,11 +219,9 @@ Public Class Img
             RaiseEvent NameChanged(Me)
         End Set
     End Property
-    Public ReadOnly Property ToString() As String
-        Get
-            Return _name
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        Return _name
+    End Function
 
     Public Property Thumbnail() As Image Implements IShape.Thumbnail
         Get
@@ -372,9 +373,10 @@ Public Class Img
             .Image = CType(Me.Image.Clone(), Image),
             .GapX = Me.GapX,
             .GapY = Me.GapY,
-            .Height = Me.Height,
-            .Width = Me.Width,
-            .RotateAngle = Me.RotateAngle
+            .Height = Me.ActHeight,
+            .Width = Me.ActWidth,
+            .RotateAngle = Me.RotateAngle,
+            .Scale = Me.Scale
         }
         ' The angles are copied before RotateRandom is set, so the setter finds the list non-empty
         ' and keeps the source's angles.
@@ -399,7 +401,7 @@ Public Class Img
         Try
             ' Numbers and Booleans are turned into text by concatenation, which follows the
             ' current culture. Booleans become True or False.
-            Return "<shape type=""image"">" & vbCrLf & "<name>" & Me.Name & "</name>" & vbCrLf &
+            Return "<shape type=""image"">" & vbCrLf & "<name>" & Security.SecurityElement.Escape(Me.Name) & "</name>" & vbCrLf &
             "<thumbnail>" & GetImageString(_thumbnail) & "</thumbnail>" & vbCrLf &
             "<image>" & GetImageString(_image) & "</image>" & vbCrLf &
             "<width>" & ActWidth & "</width>" & vbCrLf &
@@ -420,7 +422,7 @@ Public Class Img
             "<scale>" & _scalePct & "</scale>" & vbCrLf &
             "</shape>"
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function

@@ -66,7 +66,9 @@ Public Class Layer
         If Shape.Thumbnail IsNot Nothing Then
             e.Graphics.DrawImage(Shape.Thumbnail, New Point(4, 4))
         End If
-        e.Graphics.DrawString(Shape.Name, New Font("Arial", 10, FontStyle.Regular), Brushes.Black, New Point(44, 12))
+        Using f As New Font("Arial", 10, FontStyle.Regular)
+            e.Graphics.DrawString(Shape.Name, f, Brushes.Black, New Point(44, 12))
+        End Using
         e.Graphics.DrawRectangle(borderpen, New Rectangle(1, 1, Me.Width - 2, Me.Height - 2))
     End Sub
 
@@ -89,12 +91,12 @@ Public Class Layer
     End Sub
 
     ''' <summary>
-    ''' The rename is committed on focus loss. Empty text keeps the old name; any other text is
-    ''' stored trimmed.
+    ''' The rename is committed on focus loss. Empty or blank text keeps the old name; any other
+    ''' text is stored trimmed.
     ''' </summary>
     Private Sub t_LostFocus(sender As Object, e As EventArgs) Handles t.LostFocus
         If t.Visible Then
-            If Not String.IsNullOrEmpty(t.Text) Then
+            If Not String.IsNullOrWhiteSpace(t.Text) Then
                 Shape.Name = t.Text.Trim()
                 Me.Invalidate()
             End If

@@ -33,17 +33,20 @@ Public Class Line
         g = Graphics.FromImage(thumbnail)
 
         ' A new bitmap starts transparent, and this fill gives the thumbnail a white background.
-        g.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, thumbnail.Width, thumbnail.Height))
+        g.FillRectangle(Brushes.White, New Rectangle(0, 0, thumbnail.Width, thumbnail.Height))
 
         ' Draws at 500x500 and then shrinks the result, so the 36x36 icon shows the spacing and
         ' width as they look on a full-size canvas.
         Draw(g, thumbnail.Size)
 
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         _thumbnail = New Bitmap(36, 36)
         Dim x As Graphics
         x = Graphics.FromImage(_thumbnail)
         x.DrawImage(thumbnail, New Rectangle(0, 0, 36, 36))
         g.Dispose()
+        x.Dispose()
+        thumbnail.Dispose()
         RaiseEvent ThumbnailChanged(Me)
 
     End Sub
@@ -212,11 +215,9 @@ Public Class Line
         End Set
     End Property
 
-    Public ReadOnly Property ToString As String
-        Get
-            Return _name
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        Return _name
+    End Function
 
     Public Property Thumbnail As Image Implements IShape.Thumbnail
         Get
@@ -283,7 +284,7 @@ Public Class Line
     Public Sub Draw(g As Graphics, canvSize As Size) Implements IShape.Draw
         Dim state = g.Save()
         Dim canvExpandWidth As Integer = 0
-        Dim p As New Pen(New SolidBrush(LineColor), LineWidth) 'pen to draw the line
+        Dim p As New Pen(LineColor, LineWidth) 'pen to draw the line
 
         If RotateRandom Then
             ' Lines are lengthened and extra lines are added beyond every edge by a fifth of the
@@ -342,8 +343,8 @@ Public Class Line
 
             x += GapY
 
-            startpt += New Point(0, GapY)
-            endpt += New Point(0, GapY)
+            startpt += New SizeF(0, GapY)
+            endpt += New SizeF(0, GapY)
 
         End While
 
@@ -351,6 +352,7 @@ Public Class Line
         ' drawn after this one.
         g.Restore(state)
 
+        p.Dispose()
     End Sub
 
     Public Function Clone() As IShape Implements IShape.Clone
@@ -359,7 +361,8 @@ Public Class Line
         ' generating new angles.
         line.RandomAngles.AddRange(RandomAngles.ToArray)
         line.RotateRandom = RotateRandom
-        line.LineWidth = LineWidth
+        line.LineWidth = ActLineWidth
+        line.Scale = Scale
         line.LineColor = LineColor
         line.IsVisible = IsVisible
         ' The copy's name is this name with "- Copy" appended.
@@ -377,7 +380,7 @@ Public Class Line
             ' can be rebuilt from them. The colour is saved as its ARGB integer. If building the
             ' text fails, a message is shown and Nothing is returned.
             Return "<shape type=""line"">" _
-                & vbCrLf & "<name>" & Name & "</name>" _
+                & vbCrLf & "<name>" & Security.SecurityElement.Escape(Name) & "</name>" _
                  & vbCrLf & "<thumbnail>" & GetThumbnailSTring() & "</thumbnail>" _
                  & vbCrLf & "<width></width>" _
                  & vbCrLf & "<height></height>" _

@@ -83,6 +83,7 @@ Public Class LineParameters
         butGenRandom.Visible = chkRandom.Checked
         nupdAngle.Visible = Not chkRandom.Checked
         Label6.Visible = Not chkRandom.Checked
+        If initialize Then Exit Sub
         curLine.RotateRandom = chkRandom.Checked
         RaiseEvent PropertyChanged(curLine)
 

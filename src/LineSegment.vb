@@ -32,11 +32,15 @@ Public Class LineSegment
     Private Sub IShape_MakeThumbnail() Implements IShape.MakeThumbnail
         Dim img As Image = New Bitmap(500, 500)
         Dim g As Graphics = Graphics.FromImage(img)
-        g.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, img.Width, img.Height))
+        g.FillRectangle(Brushes.White, New Rectangle(0, 0, img.Width, img.Height))
         Draw(g, img.Size)
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         _thumbnail = New Bitmap(36, 36)
-        Graphics.FromImage(_thumbnail).DrawImage(img, New Rectangle(0, 0, 36, 36))
+        Using t = Graphics.FromImage(_thumbnail)
+            t.DrawImage(img, New Rectangle(0, 0, 36, 36))
+        End Using
         g.Dispose()
+        img.Dispose()
         RaiseEvent ThumbnailChanged(Me)
 
 
@@ -186,11 +190,9 @@ Public Class LineSegment
         End Set
     End Property
 
-    ReadOnly Property ToString As String
-        Get
-            Return _name
-        End Get
-    End Property
+    Overrides Function ToString() As String
+        Return _name
+    End Function
 
     Property Thumbnail As Image Implements IShape.Thumbnail
         Get
@@ -240,7 +242,7 @@ Public Class LineSegment
     End Property
 
     Sub Draw(g As Graphics, canvSize As Size) Implements IShape.Draw
-        Dim p As Pen = New Pen(New SolidBrush(Me.LineColor), LineWidth)
+        Dim p As Pen = New Pen(Me.LineColor, LineWidth)
         Dim vert_pos As Single = Me.OffsetY
         Dim pos = New Point(Me.OffsetX, Me.OffsetY)
         Dim stopX As Single = canvSize.Width
@@ -311,10 +313,11 @@ Public Class LineSegment
             End While
             vert_pos = vert_pos + Me.GapY + Me.LineWidth
         End While
+        p.Dispose()
     End Sub
     Function Clone() As IShape Implements IShape.Clone
         Dim shp As New LineSegment With {.DOffsetX = Me.DOffsetX, .DOffsetY = Me.DOffsetY, .OffsetX = Me.OffsetX, .OffsetY = Me.OffsetY, .GapX = Me.GapX, .GapY = Me.GapY,
-            .Width = Me.Width, .Name = Me.Name + "- Copy", .RotateAngle = Me.RotateAngle, .LineWidth = Me.LineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible}
+            .Width = Me.ActWidth, .Name = Me.Name + "- Copy", .RotateAngle = Me.RotateAngle, .LineWidth = Me.ActLineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible, .Scale = Me.Scale}
         ' The angles are copied before RotateRandom is set, so the list is not empty and the clone
         ' keeps the source's pattern instead of generating new angles.
         shp.RandomAngles.AddRange(Me.RandomAngles.ToArray())
@@ -335,7 +338,7 @@ Public Class LineSegment
         Try
             xml =
     "<shape type=""linesegment"">" & vbCrLf &
-    "<name>" & Me.Name & "</name>" & vbCrLf &
+    "<name>" & Security.SecurityElement.Escape(Me.Name) & "</name>" & vbCrLf &
     "<thumbnail>" & GetThumbnailSTring() & "</thumbnail>" & vbCrLf &
     "<width>" & Me.ActWidth & "</width>" & vbCrLf &
     "<height></height>" & vbCrLf &

@@ -89,6 +89,7 @@ Public Class LineSegmentParameters
         ' In random mode the fixed angle is hidden and only the Seed button is shown.
         nupdAngle.Visible = Not (chkRandom.Checked)
         Label6.Visible = Not (chkRandom.Checked)
+        If initialize OrElse curLine Is Nothing Then Exit Sub
         curLine.RotateRandom = chkRandom.Checked
         RaiseEvent PropertyChanged(curLine)
     End Sub

@@ -115,7 +115,7 @@ Public Class MainForm
             ' ask to save.
             Canvas1.Modified = False
         Catch ex As Exception
-
+            DE(ex)
         End Try
 
     End Sub
@@ -657,7 +657,8 @@ Public Class MainForm
                 ' The shapes now belong to the layers and the canvas. SaveFile refills this list
                 ' from the canvas on every save.
                 curPat.Layers.Clear()
-
+            Else
+                Return False
             End If
             Canvas1.Modified = False
             Return True
@@ -718,7 +719,8 @@ Public Class MainForm
             imgListLibrary.Images.Clear()
             Dim imgs = Directory.GetFiles(ImageDir & "\" & lstCategories.SelectedItem, "*.png")
             For Each img In imgs
-                Dim ag = Image.FromFile(LocalPath(img))
+                ' Read from the bytes, so the file is not held open while the list shows it.
+                Dim ag = Image.FromStream(New MemoryStream(File.ReadAllBytes(img)))
                 imgListLibrary.Images.Add(img, ag)
                 Dim lv As New ListViewItem(Path.GetFileNameWithoutExtension(img), imgListLibrary.Images.Count - 1)
                 lv.ImageKey = img
@@ -759,8 +761,7 @@ Public Class MainForm
             If s.ShowDialog = DialogResult.OK Then
 
 
-                SaveFile(s.FileName)
-                Canvas1.Modified = False
+                If SaveFile(s.FileName) Then Canvas1.Modified = False
 
             End If
             s = Nothing
@@ -848,7 +849,7 @@ Public Class MainForm
                 If c.Substring(c.Length - 9, 5) = "thumb" Then
                     Dim a = c.Substring(0, c.Length - 10) & ".png"
                     If Not File.Exists(a) Then Continue For
-                    Dim im As Image = Image.FromFile(LocalPath(c))
+                    Dim im As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(c)))
                     imgCustom.Images.Add(a, im)
                     Dim lv As New ListViewItem(Path.GetFileNameWithoutExtension(a))
                     lv.ImageKey = a

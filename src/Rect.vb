@@ -32,14 +32,17 @@ Public Class Rect
         ' tiling as it appears on a 500-pixel canvas rather than a single tile.
         Dim img As Image = New Bitmap(500, 500)
         Dim g As Graphics = Graphics.FromImage(img)
-        g.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, img.Width, img.Height))
+        g.FillRectangle(Brushes.White, New Rectangle(0, 0, img.Width, img.Height))
         Me.Draw(g, img.Size)
+        If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
         _thumbnail = New Bitmap(36, 36)
 
         Dim g1 As Graphics = Graphics.FromImage(_thumbnail)
         g1.DrawImage(img, New Rectangle(0, 0, 36, 36))
 
         g.Dispose()
+        g1.Dispose()
+        img.Dispose()
         RaiseEvent ThumbnailChanged(Me)
     End Sub
 
@@ -216,11 +219,9 @@ Public Class Rect
         End Set
     End Property
 
-    Public ReadOnly Property ToString As String
-        Get
-            Return _name
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        Return _name
+    End Function
 
     Public Property Thumbnail As Image Implements IShape.Thumbnail
         Get
@@ -275,7 +276,7 @@ Public Class Rect
     End Property
 
     Public Sub Draw(g As Graphics, canvSize As Size) Implements IShape.Draw
-        Dim p As New Pen(New SolidBrush(LineColor), LineWidth)
+        Dim p As New Pen(LineColor, LineWidth)
 
         Dim y As Single = OffsetY
         Dim l1 As Single
@@ -342,6 +343,7 @@ Public Class Rect
             y += Me.GapY + Me.Height
         End While
 
+        p.Dispose()
     End Sub
 
     ''' <summary>
@@ -354,7 +356,9 @@ Public Class Rect
             ' The rectangle is centred on the translated origin, so rotation turns it
             ' about its own centre. Point and Size take integers, so positions and sizes
             ' are rounded to whole pixels.
-            g.FillRectangle(New SolidBrush(Me.FillColor), New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
+            Using br As New SolidBrush(Me.FillColor)
+                g.FillRectangle(br, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
+            End Using
             g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
         Else
             g.DrawRectangle(p, New Rectangle(New Point(-Me.Width / 2, -Me.Height / 2), New Size(Me.Width, Me.Height)))
@@ -362,8 +366,8 @@ Public Class Rect
     End Sub
 
     Public Overridable Function Clone() As IShape Implements IShape.Clone
-        Dim r As New Rect With {.DOffsetX = Me.DOffsetX, .DOffsetY = Me.DOffsetY, .FillColor = Me.FillColor, .OffsetX = Me.OffsetX, .OffsetY = Me.OffsetY, .GapX = Me.GapX, .GapY = Me.GapY, .Height = Me.Height, .Width = Me.Width, .Name = Me.Name & "- Copy",
-        .RotateAngle = Me.RotateAngle, .LineWidth = Me.LineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible}
+        Dim r As New Rect With {.DOffsetX = Me.DOffsetX, .DOffsetY = Me.DOffsetY, .FillColor = Me.FillColor, .OffsetX = Me.OffsetX, .OffsetY = Me.OffsetY, .GapX = Me.GapX, .GapY = Me.GapY, .Height = Me.ActHeight, .Width = Me.ActWidth, .Name = Me.Name & "- Copy",
+        .RotateAngle = Me.RotateAngle, .LineWidth = Me.ActLineWidth, .LineColor = Me.LineColor, .IsVisible = Me.IsVisible, .Scale = Me.Scale}
         ' The angles are copied before RotateRandom is set. The setter only generates new angles
         ' when the list is empty, so this order keeps the clone's pattern identical.
         r.RandomAngles.AddRange(Me.RandomAngles.ToArray)
@@ -377,7 +381,7 @@ Public Class Rect
     Overridable Function GetXML() As String Implements IShape.GetXML
         Try
             Return "<shape type=""rectangle"">
-<name>" & Name & "</name>
+<name>" & Security.SecurityElement.Escape(Name) & "</name>
 <thumbnail>" & GetThumbnailSTring() & "</thumbnail>
 <width>" & Me.ActWidth & "</width>
 <height>" & Me.ActHeight & "</height>

@@ -94,6 +94,9 @@ Public Class Savetiled
                 bmp.Save(SD.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
         End If
+        g.Dispose()
+        bmp.Dispose()
+        SD.Dispose()
         Close()
     End Sub
 

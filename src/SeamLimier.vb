@@ -55,9 +55,11 @@ Public Class SeamLimier
         End If
         currentZoom = z / 100
         Dim ar As Single = _image.Width / _image.Height
+        If zoomedImage IsNot Nothing Then zoomedImage.Dispose()
         zoomedImage = New Bitmap(CInt(_image.Width * currentZoom), CInt(currentZoom * _image.Height))
         Dim g As Graphics = Graphics.FromImage(zoomedImage)
         g.DrawImage(_image, New RectangleF(New Point(0, 0), zoomedImage.Size))
+        g.Dispose()
         ' Changing Size fires Resize, so a new zoom resets the box to the whole picture. Applying
         ' the same zoom again leaves the box in place.
         Me.Size = zoomedImage.Size + New Size(1, 1)
@@ -161,6 +163,7 @@ Public Class SeamLimier
         Dim bCropped As New Bitmap(CInt(w), CInt(h))
         Dim g As Graphics = Graphics.FromImage(bCropped)
         g.DrawImage(_image, New Rectangle(0, 0, w, h), New Rectangle(x, y, w, h), GraphicsUnit.Pixel)
+        g.Dispose()
         Return bCropped
     End Function
 End Class

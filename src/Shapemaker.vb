@@ -291,17 +291,17 @@ Friend Class Shapemaker
                             Case CShape.GradDir.RightToLeft
                                 newAngle = 180
                             Case CShape.GradDir.LTtoRB
-                                newAngle = 225
-                            Case CShape.GradDir.RBtoLT
                                 newAngle = 45
+                            Case CShape.GradDir.RBtoLT
+                                newAngle = 225
                             Case CShape.GradDir.RTtoLB
-                                newAngle = -45
-                            Case CShape.GradDir.LBtoRT
                                 newAngle = 135
+                            Case CShape.GradDir.LBtoRT
+                                newAngle = -45
                             Case CShape.GradDir.TopToBottom
-                                newAngle = -90
-                            Case CShape.GradDir.BottomtoTop
                                 newAngle = 90
+                            Case CShape.GradDir.BottomtoTop
+                                newAngle = -90
                         End Select
                         Dim lngrbr As New Drawing2D.LinearGradientBrush(c.Path.GetBounds, c.Grad2Color, c.FillColor, newAngle)
                         e.Graphics.FillPath(lngrbr, pth)
@@ -351,17 +351,17 @@ Friend Class Shapemaker
                     Case GradDir.RightToLeft
                         newAngle = 180
                     Case GradDir.LTtoRB
-                        newAngle = 225
-                    Case GradDir.RBtoLT
                         newAngle = 45
+                    Case GradDir.RBtoLT
+                        newAngle = 225
                     Case GradDir.RTtoLB
-                        newAngle = -45
-                    Case GradDir.LBtoRT
                         newAngle = 135
+                    Case GradDir.LBtoRT
+                        newAngle = -45
                     Case GradDir.TopToBottom
-                        newAngle = -90
-                    Case GradDir.BottomtoTop
                         newAngle = 90
+                    Case GradDir.BottomtoTop
+                        newAngle = -90
                 End Select
                 Dim lngrbr As New Drawing2D.LinearGradientBrush(pth.GetBounds, butGrad2Color.BackColor, butBackColor.BackColor, newAngle)
                 e.Graphics.FillPath(lngrbr, pth)
@@ -568,6 +568,7 @@ Friend Class Shapemaker
 
             bmpGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             cplxShape.RenderImage(bmpGraphics)
+            bmpGraphics.Dispose()
             'Save the image as the name of the file
             Dim imgFile As String = imgpth & "\" & cplxShape.Name & ".png"
             ' Any earlier image with the same name is removed before the new one is written.
@@ -582,7 +583,8 @@ Friend Class Shapemaker
             ' The full image is stretched to 48x48 whatever its aspect ratio.
             grph.DrawImage(bmp2, New Rectangle(0, 0, 48, 48))
             ' The frame is drawn at 47 so that its 1-pixel line stays inside the 48-pixel bitmap.
-            grph.DrawRectangle(New Pen(Color.Black, 1), New Rectangle(0, 0, 47, 47))
+            grph.DrawRectangle(Pens.Black, New Rectangle(0, 0, 47, 47))
+            grph.Dispose()
             ' bmp2 can only be released once it has been drawn into the thumbnail.
             bmp2.Dispose()
             bmp3.Save(LocalPath(imgpth & "\" & cplxShape.Name & "_thumb.png"))

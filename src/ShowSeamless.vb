@@ -40,7 +40,8 @@ Public Class ShowSeamless
             targetZoom = CSng(CDbl(cboZoomTarget.Text) / 100)
             targSize = New Drawing.Size(CInt(tim.Width * (targetZoom)), CInt(tim.Height * (targetZoom)))
 
-            trgImage = New Bitmap(CInt(targSize.Width), CInt(targSize.Height))
+            ' A tile is at least one pixel, however small the zoomed marking.
+            trgImage = New Bitmap(Math.Max(1, CInt(targSize.Width)), Math.Max(1, CInt(targSize.Height)))
         End If
 
     End Sub
@@ -56,15 +57,19 @@ Public Class ShowSeamless
     ''' </summary>
     Private Sub pnlTargetCanvas_Paint(sender As Object, e As PaintEventArgs) Handles tCanvas.Paint
 
+        If tim IsNot Nothing Then tim.Dispose()
         tim = SeamLimier1.GetMarkedImage()
         If tim IsNot Nothing Then
             targSize = New Drawing.Size(CInt(tim.Width * (targetZoom)), CInt(tim.Height * (targetZoom)))
 
-            trgImage = New Bitmap(CInt(targSize.Width), CInt(targSize.Height))
+            If trgImage IsNot Nothing Then trgImage.Dispose()
+            ' A tile is at least one pixel, however small the zoomed marking.
+            trgImage = New Bitmap(Math.Max(1, CInt(targSize.Width)), Math.Max(1, CInt(targSize.Height)))
 
             Dim g As Graphics = Graphics.FromImage(trgImage)
 
             g.DrawImage(tim, New Rectangle(New Point(0, 0), trgImage.Size))
+            g.Dispose()
 
             Dim x, y As Single
             x = 0
@@ -214,8 +219,9 @@ Public Class ShowSeamless
     End Sub
 
     Private Sub butSaveLarger_Click(sender As Object, e As EventArgs) Handles butSaveLarger.Click
-        Dim st = New Savetiled(SeamLimier1.GetMarkedImage, c.IsTransparent)
+        Dim st = New Savetiled(SeamLimier1.GetMarkedImage, _istransparent)
         st.ShowDialog()
+        st.Dispose()
     End Sub
 
     Private Sub butOpenimage_Click(sender As Object, e As EventArgs) Handles butOpenimage.Click
@@ -225,20 +231,20 @@ Public Class ShowSeamless
 
 
             If openFileDialog1.ShowDialog = DialogResult.OK Then
+                Dim si = Image.FromFile(openFileDialog1.FileName)
+                ' The size is checked before srcImage, the marker or the transparency is
+                ' replaced, so a rejected file leaves the current image in place.
+                If si.Width > 2048 Or si.Height > 2048 Then
+                    MsgBox("Image is larger than 2048x2048, so not processing it", MsgBoxStyle.Exclamation)
+                    si.Dispose()
+                    Exit Sub
+                End If
                 ' FilterIndex counts from 1, so 2 is the PNG entry. A PNG is treated as
                 ' transparent.
                 If openFileDialog1.FilterIndex = 2 Then
                     _istransparent = True
                 Else
                     _istransparent = False
-                End If
-
-                Dim si = Image.FromFile(openFileDialog1.FileName)
-                ' The size is checked before srcImage or the marker is replaced, so a rejected
-                ' file leaves the current image in place.
-                If si.Width > 2048 Or si.Height > 2048 Then
-                    MsgBox("Image is larger than 2048x2048, so not processing it", MsgBoxStyle.Exclamation)
-                    Exit Sub
                 End If
                 srcImage = si
                 SeamLimier1.SetImage(si)

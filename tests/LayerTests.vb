@@ -1,3 +1,5 @@
+Imports System.Text.RegularExpressions
+
 ''' <summary>
 ''' Jobs 3, 4 and 5: adding a layer through SelectShape, editing it, and the layer list.
 ''' </summary>
@@ -58,6 +60,16 @@ Public Class LayerTests
     End Sub
 
     <Fact>
+    Sub Line_StepsDownByAFractionalGap()
+        Dim l As New Line With {.GapY = 0.4, .LineColor = Color.Red}
+        Using b As New Bitmap(40, 40), g = Graphics.FromImage(b)
+            g.Clear(Color.White)
+            l.Draw(g, b.Size)
+            Assert.Equal(Color.Red.ToArgb, b.GetPixel(20, 30).ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Sub Editor_NumberAndChosenColourReachTheShapeAndTheCanvas()
         Dim f = Started()
         Dim c As New Circle With {.Name = "c"}
@@ -74,6 +86,14 @@ Public Class LayerTests
         Run(f.CircleParameters1, "butFillColor_Click")
         Assert.Equal(green.ToArgb, c.FillColor.ToArgb)
         Assert.NotEqual(0, Count(f.Canvas1, green))
+
+        ' Selecting layers whose random rotation differs changes neither shape.
+        f.layerCont.AddLayer(New Layer(New Circle With {.Name = "turning", .RotateRandom = True}))
+        f.Canvas1.Modified = False
+        CType(f.layerCont.Controls(0), Layer).Selected = True
+        CType(f.layerCont.Controls(1), Layer).Selected = True
+        Assert.False(f.Canvas1.Modified)
+        Assert.False(c.RotateRandom)
     End Sub
 
     <Fact>
@@ -86,6 +106,11 @@ Public Class LayerTests
         f.ArcParameters1.nupdAltOffsetX.Value = 30
         Assert.Equal(30, a.DOffsetX)
         Assert.NotEqual(before, Snapshot(f.Canvas1.FinalImage))
+        ' A height typed at Scale 200 is drawn scaled, as the width is.
+        f.ArcParameters1.nupdScale.Value = 200
+        f.ArcParameters1.nupdRad2.Value = 40
+        Assert.Equal(80, a.Height)
+        Assert.Equal(40, a.ActHeight)
 
         CType(f.layerCont.Controls(0), Layer).Selected = True
         Assert.Equal(0, f.ArcParameters1.nupdAltOffsetX.Value)
@@ -148,6 +173,12 @@ Public Class LayerTests
         Run(f, "butDuplicate_Click")
         Assert.Equal("c- Copy", f.Canvas1.Shapes.Last.Name)
         Assert.IsType(Of Circle)(f.Canvas1.Shapes.Last)
+        ' A copy of a scaled shape writes the same sizes and scale as the shape.
+        Dim values = Function(s As IShape) Regex.Replace(s.GetXML, "<name>.*?</name>|<thumbnail>[\s\S]*?</thumbnail>", "")
+        For Each s As IShape In {New Line, New LineSegment, New Circle, New Arc, New Rect, New Triangle, New Img With {.Image = New Bitmap(9, 9)}}
+            s.Scale = 200
+            Assert.Equal(values(s), values(s.Clone))
+        Next
 
         ' Deleting the selected copy selects the layer below it.
         Run(f, "butDel_Click")

@@ -50,6 +50,20 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Sub ShapeMakerElement_GradientStartsWithItsSecondColourAtTheNamedSide()
+        Dim c As New CShape With {.Fill = True, .HasGradient = True, .Grad2Color = Color.Red, .FillColor = Color.Blue}
+        c.Points.AddRange({New Point(0, 0), New Point(40, 0), New Point(40, 40), New Point(0, 40), New Point(0, 0)})
+        For Each d In {CShape.GradDir.TopToBottom, CShape.GradDir.LTtoRB}
+            c.GradDirection = d
+            Using b As New Bitmap(41, 41), g = Graphics.FromImage(b)
+                c.PaintMe(g)
+                Assert.True(b.GetPixel(3, 3).R > b.GetPixel(3, 3).B, d.ToString)
+                Assert.True(b.GetPixel(37, 37).B > b.GetPixel(37, 37).R, d.ToString)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Sub ShapeMaker_SavesTwoElementsWhereTheShapesTabAndItsOpenFindThem()
         Dim shapes = Path.Combine(Content, "Custom Shapes")
         For Each old In {"Editable/star.cshp", "Images/star.png", "Images/star_thumb.png"}

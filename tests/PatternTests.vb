@@ -60,6 +60,11 @@ Public Class PatternTests
         g.Canvas1.Shapes(0).OffsetY = 70
         Run(g, "MainForm_KeyDown", g, New KeyEventArgs(Keys.Control Or Keys.S))
         Assert.Contains("<offsety>70</offsety>", IO.File.ReadAllText(file))
+
+        ' A file that is not a pattern opens nothing and leaves the changes unsaved.
+        g.Canvas1.Modified = True
+        Assert.False(Run(g, "OpenPattern", Path.Combine(category, "notes.pd1")))
+        Assert.True(g.Canvas1.Modified)
     End Sub
 
     <Fact>
@@ -83,6 +88,13 @@ Public Class PatternTests
         Assert.Equal(saved, IO.File.ReadAllText(first))
         Assert.Contains("<name>r</name>", IO.File.ReadAllText(second))
 
+        ' Save as a file that can't be written shows why and keeps the changes unsaved.
+        f.Canvas1.Modified = True
+        ChooseFile("/proc/pd-third.pd1")
+        Answer("OK")
+        Run(f, "SaveasToolStripMenuItem_Click")
+        Assert.True(f.Canvas1.Modified)
+
         Dim g = Started()
         Run(g, "OpenPattern", first)
         Assert.True(g.Canvas1.IsTransparent)
@@ -94,8 +106,15 @@ Public Class PatternTests
     Sub ReadXML_ThumbnailOnlyOrAFileThatIsNotAPattern()
         Dim file = Path.Combine(Path.GetTempPath(), "pd-one.pd1")
         Dim p As New Pattern With {.Thumbnail = New Bitmap(96, 96)}
-        p.Layers.Add(New Circle With {.Name = "c"})
+        ' Each kind of shape, named with characters that XML escapes.
+        p.Layers.AddRange({New Line, New LineSegment, New Circle, New Arc, New Rect, New Triangle, New Img With {.Image = New Bitmap(9, 9)}})
+        For Each s In p.Layers
+            s.Name = "R&D <" & s.GetType().Name & ">"
+        Next
         Assert.True(p.SaveFile(file))
+        Dim all As New Pattern
+        Assert.True(all.ReadXML(file, False, Nothing))
+        Assert.Equal(p.Layers.Select(Function(s) s.Name), all.Layers.Select(Function(s) s.Name))
 
         Dim thumb As Image = Nothing
         Dim q As New Pattern

@@ -51,5 +51,20 @@ Public Class SeamlessTests
         Using b As New Bitmap(larger)
             Assert.Equal(New Size(tile.Width * 3, tile.Height * 2), b.Size)
         End Using
+
+        ' A pointer that leaves the grip's left edge, still inside the marker, moves the grip with it.
+        Dim grip = ss.SeamLimier1.Controls(0)
+        Run(grip, "Handle_MouseMove", grip, New MouseEventArgs(MouseButtons.Left, 0, -2, 4, 0))
+        Assert.Equal(18, grip.Left)
+
+        ' With handle 4 dragged back onto handle 0, the tile at 10 % is under a pixel and still shows.
+        Dim corner = ss.SeamLimier1.Controls(4)
+        Run(corner, "Handle_MouseDown", corner, New MouseEventArgs(MouseButtons.Left, 1, 4, 4, 0))
+        Run(corner, "Handle_MouseMove", corner, New MouseEventArgs(MouseButtons.Left, 0, 4 + grip.Left + 1 - corner.Right, 4, 0))
+        Run(corner, "Handle_MouseMove", corner, New MouseEventArgs(MouseButtons.Left, 0, 4, 4 + grip.Top + 1 - corner.Bottom, 0))
+        ss.cboZoomTarget.SelectedItem = "10"
+        Using b As New Bitmap(ss.tCanvas.Width, ss.tCanvas.Height), g = Graphics.FromImage(b)
+            Run(ss, "pnlTargetCanvas_Paint", ss.tCanvas, New PaintEventArgs(g, New Rectangle(Point.Empty, b.Size)))
+        End Using
     End Sub
 End Class
