@@ -1,5 +1,3 @@
-Imports System.Text.RegularExpressions
-
 ''' <summary>
 ''' Jobs 3, 4 and 5: adding a layer through SelectShape, editing it, and the layer list.
 ''' </summary>
@@ -174,10 +172,11 @@ Public Class LayerTests
         Assert.Equal("c- Copy", f.Canvas1.Shapes.Last.Name)
         Assert.IsType(Of Circle)(f.Canvas1.Shapes.Last)
         ' A copy of a scaled shape writes the same sizes and scale as the shape.
-        Dim values = Function(s As IShape) Regex.Replace(s.GetXML, "<name>.*?</name>|<thumbnail>[\s\S]*?</thumbnail>", "")
         For Each s As IShape In {New Line, New LineSegment, New Circle, New Arc, New Rect, New Triangle, New Img With {.Image = New Bitmap(9, 9)}}
             s.Scale = 200
-            Assert.Equal(values(s), values(s.Clone))
+            Dim copy = s.Clone
+            copy.Name = s.Name
+            Assert.Equal(Values(s), Values(copy))
         Next
 
         ' Deleting the selected copy selects the layer below it.

@@ -1,16 +1,7 @@
-Imports System.Text.RegularExpressions
-
 ''' <summary>
 ''' Job 7: pattern files, the Patterns tab and opening a pattern.
 ''' </summary>
 Public Class PatternTests
-    ''' <summary>
-    ''' What a shape writes of itself, less the thumbnail, which is a JPEG and so not exact.
-    ''' </summary>
-    Private Shared Function Values(s As IShape) As String
-        Return Regex.Replace(s.GetXML, "<thumbnail>[\s\S]*?</thumbnail>", "")
-    End Function
-
     <Fact>
     Sub SavedPattern_IsListedWithItsThumbnailAndOpensWithTheSameCanvas()
         Dim category = Path.Combine(Content, "Patterns", "tests")

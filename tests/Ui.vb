@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -87,6 +88,13 @@ Module Ui
 
     Function Pixel(c As Canvas, x As Integer, y As Integer) As Color
         Return CType(c.FinalImage, Bitmap).GetPixel(x, y)
+    End Function
+
+    ''' <summary>
+    ''' What a shape writes of itself, less the thumbnail, which is a JPEG and so not exact.
+    ''' </summary>
+    Function Values(s As IShape) As String
+        Return Regex.Replace(s.GetXML, "<thumbnail>[\s\S]*?</thumbnail>", "")
     End Function
 
     Function Snapshot(img As Image) As String
