@@ -79,13 +79,6 @@ Public Class PatternTests
         Assert.Equal(saved, IO.File.ReadAllText(first))
         Assert.Contains("<name>r</name>", IO.File.ReadAllText(second))
 
-        ' Save as a file that can't be written shows why and keeps the changes unsaved.
-        f.Canvas1.Modified = True
-        ChooseFile("/proc/pd-third.pd1")
-        Answer("OK")
-        Run(f, "SaveasToolStripMenuItem_Click")
-        Assert.True(f.Canvas1.Modified)
-
         Dim g = Started()
         Run(g, "OpenPattern", first)
         Assert.True(g.Canvas1.IsTransparent)

@@ -66,5 +66,7 @@ Public Class SeamlessTests
         Using b As New Bitmap(ss.tCanvas.Width, ss.tCanvas.Height), g = Graphics.FromImage(b)
             Run(ss, "pnlTargetCanvas_Paint", ss.tCanvas, New PaintEventArgs(g, New Rectangle(Point.Empty, b.Size)))
         End Using
+        ' Closed, so its thousands of one-pixel tiles are not painted again under later tests' windows.
+        ss.Close()
     End Sub
 End Class
