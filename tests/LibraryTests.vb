@@ -65,6 +65,8 @@ Public Class LibraryTests
 
     <Fact>
     Sub ShapeMaker_SavesTwoElementsWhereTheShapesTabAndItsOpenFindThem()
+        ' The shape maker is opened from the program, which makes the shape folders on its first run.
+        Started()
         Dim shapes = Path.Combine(Content, "Custom Shapes")
         For Each old In {"Editable/star.cshp", "Images/star.png", "Images/star_thumb.png"}
             File.Delete(Path.Combine(shapes, old))

@@ -62,10 +62,11 @@ Public Class StartTests
             ' Contents looks next to the running executable, so the program itself is started from
             ' the build of src, on a display of its own, and Help > Contents is clicked in its window
             ' until the opener is called; the splash screen holds the window for the first seconds.
+            ' A new Xvfb now and then turns a client away, so the program is started again if it stopped.
             Dim exe = New Uri(GetType(MainForm).Assembly.CodeBase).LocalPath.Replace("/tests/bin/", "/src/bin/")
-            File.WriteAllText(Path.Combine(bin, "contents.sh"), "mono '" & exe & "' & for i in $(seq 30); do sleep 1; " &
-                "xdotool search --onlyvisible --pid $! --name '^Pattern Designer$' mousemove --window %1 128 13 click 1 sleep 0.5 mousemove --window %1 174 35 click 1; " &
-                "[ -s '" & asked & "' ] && break; done; kill $!" & vbLf)
+            File.WriteAllText(Path.Combine(bin, "contents.sh"), "for i in $(seq 30); do kill -0 ""$p"" 2>/dev/null || { mono '" & exe & "' & p=$!; }; sleep 1; " &
+                "xdotool search --onlyvisible --pid $p --name '^Pattern Designer$' mousemove --window %1 128 13 click 1 sleep 0.5 mousemove --window %1 174 35 click 1; " &
+                "[ -s '" & asked & "' ] && break; done; kill $p" & vbLf)
             Dim manual = handed(Sub() Process.Start("xvfb-run", "-a sh " & Path.Combine(bin, "contents.sh")).WaitForExit())
             Assert.EndsWith("PatternDesigner Manual v1.0.4.pdf", manual)
             Assert.Equal("%PDF-", File.ReadAllText(manual).Substring(0, 5))
