@@ -35,11 +35,13 @@ Public Class ShowSeamless
         tCanvas.Size = New Size(CInt(targSize.Width * 3), CInt(targSize.Height * 3))
 
 
+        If tim IsNot Nothing Then tim.Dispose()
         tim = SeamLimier1.GetMarkedImage()
         If tim IsNot Nothing Then
             targetZoom = CSng(CDbl(cboZoomTarget.Text) / 100)
             targSize = New Drawing.Size(CInt(tim.Width * (targetZoom)), CInt(tim.Height * (targetZoom)))
 
+            If trgImage IsNot Nothing Then trgImage.Dispose()
             ' A tile is at least one pixel, however small the zoomed marking.
             trgImage = New Bitmap(Math.Max(1, CInt(targSize.Width)), Math.Max(1, CInt(targSize.Height)))
         End If
