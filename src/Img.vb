@@ -1,6 +1,3 @@
-Imports System.Data.SqlTypes
-Imports System.Runtime.Serialization.Formatters
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 
 Public Class Img
     Implements IShape
@@ -36,7 +33,7 @@ Public Class Img
         g.FillRectangle(Brushes.White, (New Rectangle(0, 0, b.Width, b.Height)))
         Draw(g, b.Size)
         If _thumbnail IsNot Nothing Then _thumbnail.Dispose()
-        _thumbnail = CType(New Bitmap(CInt(36), CInt(36)), Bitmap)
+        _thumbnail = New Bitmap(36, 36)
         Dim i As Graphics = Graphics.FromImage(_thumbnail)
         i.DrawImage(b, New Rectangle(0, 0, 36, 36))
         g.Dispose()
@@ -319,10 +316,10 @@ Public Class Img
                 cc = cc + 1
                 ' Even columns are shifted down by DOffsetY.
                 If cc Mod 2 = 0 Then
-                    g.TranslateTransform(CSng(p.X), CSng(p.Y) + Me.DOffsetY) 'DO and DOffsetY
+                    g.TranslateTransform(p.X, p.Y + Me.DOffsetY) 'DO and DOffsetY
 
                 Else
-                    g.TranslateTransform(CSng(p.X), CSng(p.Y))
+                    g.TranslateTransform(p.X, p.Y)
 
                 End If
 
@@ -331,10 +328,10 @@ Public Class Img
                     ' The wrap at 100 assumes RandomAngles holds at least 100 entries, as
                     ' GenRandomAngles makes.
                     If rotindex >= 100 Then rotindex = 0
-                    g.RotateTransform(CSng(Me.RandomAngles(rotindex)))
+                    g.RotateTransform(Me.RandomAngles(rotindex))
 
                 Else
-                    g.RotateTransform(CSng(Me.RotateAngle))
+                    g.RotateTransform(Me.RotateAngle)
 
                 End If
 
@@ -350,10 +347,10 @@ Public Class Img
                     x = x + Me.GapX + (Me.Width)
                     ' p moves by the step rounded to whole pixels, while x, which ends the row,
                     ' keeps the fraction.
-                    p = p + New Point(CInt(Me.GapX + Me.Width), CInt(0))
+                    p = p + New Point(CInt(Me.GapX + Me.Width), 0)
                 Else
                     x = x + Me.GapX + (Me.Width)
-                    p = p + New Point(CInt(Me.GapX + Me.Width), CInt(0))
+                    p = p + New Point(CInt(Me.GapX + Me.Width), 0)
 
                 End If
 

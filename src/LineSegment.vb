@@ -291,7 +291,7 @@ Public Class LineSegment
                     ' The index runs across the whole drawing and wraps at 100 without restarting
                     ' per row. RandomAngles must therefore hold at least 100 entries whenever
                     ' RotateRandom is on.
-                    g.RotateTransform(CType(Me.RandomAngles(cnt_rand), Single))
+                    g.RotateTransform(Me.RandomAngles(cnt_rand))
                 Else
 
                     g.RotateTransform(Me.RotateAngle)

@@ -1,10 +1,5 @@
-Imports System.CodeDom.Compiler
-Imports System.ComponentModel
 Imports System.Diagnostics.Process
 Imports System.IO
-Imports System.Windows.Forms.ImageList
-Imports Microsoft.VisualBasic.ApplicationServices
-Imports SolroRa.Applications.My.Resources
 
 ''' <summary>
 ''' Main window of the designer. Canvas1 holds the shapes that are drawn, and layerCont holds one
