@@ -5,7 +5,7 @@ Public Class ArcParameters
     Public Event PropertyChanged(sh As IShape)
     Dim initialize As Boolean
 
-    Private Sub LineParameters_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub ArcParameters_Load(sender As Object, e As EventArgs) Handles Me.Load
     End Sub
 
     Public Sub SetShape(s As IShape)

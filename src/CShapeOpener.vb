@@ -39,7 +39,7 @@ Friend Class CShapeOpener
         Me.Close()
     End Sub
 
-    Private Sub CShapeSaver_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CShapeOpener_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
 
             ' On an error, any names already listed are kept.

@@ -5,7 +5,7 @@ Public Class CircleParameters
     Public Event PropertyChanged(sh As IShape)
     Private initialize As Boolean
 
-    Private Sub LineParameters_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CircleParameters_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
     ''' <summary>

@@ -4,7 +4,7 @@ Public Class LineSegmentParameters
     Public Event PropertyChanged(sh As IShape)
     Dim initialize As Boolean
 
-    Private Sub LineParameters_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub LineSegmentParameters_Load(sender As Object, e As EventArgs) Handles Me.Load
     End Sub
     Public Sub SetShape(s As IShape)
 

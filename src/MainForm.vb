@@ -115,7 +115,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub cboSize_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboZoom.SelectedIndexChanged
+    Private Sub cboZoom_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboZoom.SelectedIndexChanged
         ' The list is DropDownList with values 100, 75, 50, 25 and 10, so the text always parses
         ' as a percentage.
         Dim p = CInt(cboZoom.Text)
@@ -179,7 +179,7 @@ Public Class MainForm
     ''' <summary>
     ''' In the limited edition the cap is 3 layers, counted as the controls inside layerCont.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles butNewLayer.Click
+    Private Sub butNewLayer_Click(sender As Object, e As EventArgs) Handles butNewLayer.Click
         If ComFun.IsLimitedEdition Then
             If layerCont.Controls.Count >= 3 Then
                 MsgBox("This is a limited edition license. You can have only 3 layers", vbInformation, Application.ProductName)
@@ -239,7 +239,7 @@ Public Class MainForm
     ''' In this form, shapes reach the canvas only through this handler. New shapes, library images
     ''' and opened patterns all go through layerCont.AddLayer.
     ''' </summary>
-    Private Sub LayerContainer1_LayerAdded(l As Layer) Handles layerCont.LayerAdded
+    Private Sub layerCont_LayerAdded(l As Layer) Handles layerCont.LayerAdded
         Me.Canvas1.AddShape(l.Shape)
 
         butUp.Enabled = True
@@ -249,11 +249,11 @@ Public Class MainForm
         Me.butDuplicate.Enabled = True
     End Sub
 
-    Private Sub LayerContainer1_LayerMoveup(l As Layer) Handles layerCont.LayerGoneUp
+    Private Sub layerCont_LayerGoneUp(l As Layer) Handles layerCont.LayerGoneUp
         Canvas1.Moveup(l.Shape)
     End Sub
 
-    Private Sub LayerContainer1_LayerMoveDown(l As Layer) Handles layerCont.LayerGoneDown
+    Private Sub layerCont_LayerGoneDown(l As Layer) Handles layerCont.LayerGoneDown
         Canvas1.MoveDown(l.Shape)
 
     End Sub
@@ -262,7 +262,7 @@ Public Class MainForm
     ''' Only one parameter editor is visible at a time. Circle, Rectangle and Triangle share
     ''' CircleParameters. Any other shape type leaves the editors as they were.
     ''' </summary>
-    Private Sub LayerContainer1_ALayerSelected(l As Layer) Handles layerCont.ALayerSelected
+    Private Sub layerCont_ALayerSelected(l As Layer) Handles layerCont.ALayerSelected
         If l.Shape.SType = IShape.ShapeType.Line Then
             LineParameters1.SetShape(l.Shape)
             LineParameters1.Show()
@@ -309,7 +309,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub LayerContainer1_LayerVisibilityChanged(l As Layer) Handles layerCont.LayerVisibilityChanged
+    Private Sub layerCont_LayerVisibilityChanged(l As Layer) Handles layerCont.LayerVisibilityChanged
         Canvas1.Modified = True
         Canvas1.ReDrawImage()
     End Sub
@@ -342,14 +342,14 @@ Public Class MainForm
     ''' Modified is set only when layerCont reports a move. The canvas order changes in the
     ''' LayerGoneUp handler.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles butUp.Click
+    Private Sub butUp_Click(sender As Object, e As EventArgs) Handles butUp.Click
         If layerCont.MoveUp Then
             Canvas1.Modified = True
 
         End If
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles butDown.Click
+    Private Sub butDown_Click(sender As Object, e As EventArgs) Handles butDown.Click
         If layerCont.MoveDown Then
             Canvas1.Modified = True
         End If
@@ -416,7 +416,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub LayerContainer1_LayersCleared() Handles layerCont.LayersCleared
+    Private Sub layerCont_LayersCleared() Handles layerCont.LayersCleared
         butUp.Enabled = False
         butDown.Enabled = False
         butDel.Enabled = False
@@ -449,11 +449,11 @@ Public Class MainForm
             If e.KeyCode = Keys.N Then
                 NewToolStripMenuItem_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.L Then
-                Button1_Click(Nothing, Nothing)
+                butNewLayer_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.U Then
-                Button2_Click(Nothing, Nothing)
+                butUp_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.D Then
-                Button3_Click(Nothing, Nothing)
+                butDown_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.R Then
                 butDel_Click(Nothing, Nothing)
             ElseIf e.KeyCode = Keys.S Then
@@ -511,7 +511,7 @@ Public Class MainForm
         Canvas1.ReDrawImage()
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles butEditSeam.Click
+    Private Sub butEditSeam_Click(sender As Object, e As EventArgs) Handles butEditSeam.Click
         ' The preview gets a clone, so it keeps its own copy of the final image.
         Dim tb As New ShowSeamless(CType(Canvas1.FinalImage.Clone, Image), Canvas1.IsTransparent, Canvas1)
         tb.Show()

@@ -53,7 +53,7 @@ Friend Class Shapemaker
         MsgBox(ex.Message, MsgBoxStyle.Critical)
     End Sub
 
-    Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseDown
+    Private Sub CShapeCanvas1_MouseDown(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseDown
         Dim b As Boolean
         If e.Button = MouseButtons.Left Then
             If chkTrackMouse.Checked Then
@@ -168,7 +168,7 @@ Friend Class Shapemaker
         End If
     End Sub
 
-    Private Sub Panel1_MouseMove(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseMove
+    Private Sub CShapeCanvas1_MouseMove(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseMove
         If e.Button = MouseButtons.Left And chkTrackMouse.Checked Then
             If continuousTrack Then
                 'this means that every point has to be captured, not just keystroke
@@ -239,11 +239,11 @@ Friend Class Shapemaker
         End If
     End Sub
 
-    Private Sub Panel1_MouseUp(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseUp
+    Private Sub CShapeCanvas1_MouseUp(sender As Object, e As MouseEventArgs) Handles CShapeCanvas1.MouseUp
         pointAdded = False
     End Sub
 
-    Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles CShapeCanvas1.Paint
+    Private Sub CShapeCanvas1_Paint(sender As Object, e As PaintEventArgs) Handles CShapeCanvas1.Paint
         ' The original smoothing mode is kept here so it can be restored on every exit.
         Dim smod As Drawing.Drawing2D.SmoothingMode = e.Graphics.SmoothingMode
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -851,7 +851,7 @@ Friend Class Shapemaker
         CShapeCanvas1.Invalidate()
     End Sub
 
-    Private Sub chkLineSegment_CheckedChanged(sender As Object, e As EventArgs) Handles chkContinuous.CheckedChanged
+    Private Sub chkContinuous_CheckedChanged(sender As Object, e As EventArgs) Handles chkContinuous.CheckedChanged
         continuousTrack = chkContinuous.Checked
     End Sub
 

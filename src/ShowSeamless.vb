@@ -57,7 +57,7 @@ Public Class ShowSeamless
     ''' the canvas origin until both edges are covered. The last row and column may run past the
     ''' edge and are clipped. If nothing is marked, the canvas gets no tiles.
     ''' </summary>
-    Private Sub pnlTargetCanvas_Paint(sender As Object, e As PaintEventArgs) Handles tCanvas.Paint
+    Private Sub tCanvas_Paint(sender As Object, e As PaintEventArgs) Handles tCanvas.Paint
 
         If tim IsNot Nothing Then tim.Dispose()
         tim = SeamLimier1.GetMarkedImage()
@@ -128,7 +128,7 @@ Public Class ShowSeamless
     End Sub
 
 
-    Private Sub pnlTargetCanvas_Resize(sender As Object, e As EventArgs) Handles tCanvas.Resize
+    Private Sub tCanvas_Resize(sender As Object, e As EventArgs) Handles tCanvas.Resize
 
         If tCanvas.Width < plnMainContainer.Width Then
             tCanvas.Left = CInt(plnMainContainer.Width / 2 - tCanvas.Width / 2)
@@ -152,7 +152,7 @@ Public Class ShowSeamless
     ''' </summary>
     Private Sub ShowSeamless_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         SeamLimier1_SizeChanged(Nothing, Nothing)
-        pnlTargetCanvas_Resize(Nothing, Nothing)
+        tCanvas_Resize(Nothing, Nothing)
     End Sub
 
     Private Sub SeamLimier1_Click(sender As Object, e As EventArgs) Handles SeamLimier1.Click

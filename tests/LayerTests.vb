@@ -17,7 +17,7 @@ Public Class LayerTests
                                           If kind = 6 Then d.LoadPicture(Picture)
                                           d.butOK.PerformClick()
                                       End Sub)
-            Run(f, "Button1_Click")
+            Run(f, "butNewLayer_Click")
             Dim s = f.Canvas1.Shapes.Last
             Assert.IsType(kinds(kind), s)
             Assert.Equal("layer " & kind, s.Name)
@@ -131,7 +131,7 @@ Public Class LayerTests
                                       d.LoadPicture(file)
                                       d.butOK.PerformClick()
                                   End Sub)
-        Run(f, "Button1_Click")
+        Run(f, "butNewLayer_Click")
         Dim s = f.Canvas1.Shapes.Single
         Dim before = Snapshot(f.Canvas1.FinalImage)
         Run(f.ImageParameters1, "butFlipVert_Click")
@@ -163,9 +163,9 @@ Public Class LayerTests
         Assert.Equal("rr", r.Name)
 
         ' c, added last, is selected and on top.
-        Run(f, "Button3_Click")
+        Run(f, "butDown_Click")
         Assert.Equal(New IShape() {c, r}, f.Canvas1.Shapes)
-        Run(f, "Button2_Click")
+        Run(f, "butUp_Click")
         Assert.Equal(New IShape() {r, c}, f.Canvas1.Shapes)
 
         Run(f, "butDuplicate_Click")

@@ -24,11 +24,11 @@ Public Class LibraryTests
         Run(s, "butnewShape_Click")
         s.chkContinuous.Checked = True
         Dim drag = {New Point(30, 200), New Point(40, 215), New Point(55, 230), New Point(70, 240), New Point(90, 235), New Point(100, 210)}
-        Run(s, "Panel1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, drag(0).X, drag(0).Y, 0))
+        Run(s, "CShapeCanvas1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, drag(0).X, drag(0).Y, 0))
         For Each p In drag.Skip(1)
-            Run(s, "Panel1_MouseMove", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 0, p.X, p.Y, 0))
+            Run(s, "CShapeCanvas1_MouseMove", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 0, p.X, p.Y, 0))
         Next
-        Run(s, "Panel1_MouseUp", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 100, 210, 0))
+        Run(s, "CShapeCanvas1_MouseUp", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 100, 210, 0))
         Assert.Equal(drag, CType(Field(s, "pts"), List(Of Point)))
         Assert.Equal(drag.Select(Function(p) p.ToString), s.lstPoints.Items.Cast(Of String))
 
@@ -41,7 +41,7 @@ Public Class LibraryTests
         s.butGrad2Color.BackColor = Color.Yellow
         s.chkTrackMouse.Checked = False
         Run(s, "butEditShape_Click")
-        Run(s, "Panel1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 60, 225, 0))
+        Run(s, "CShapeCanvas1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, 60, 225, 0))
         Dim element = CType(Field(s, "cplxShape"), ComplexShape).CShapes.Single
         Assert.True(element.Selected)
         Assert.Equal(6, element.BorderSize)
@@ -80,7 +80,7 @@ Public Class LibraryTests
             If p.IsEmpty Then
                 Run(s, "butSaveThis_Click")
             Else
-                Run(s, "Panel1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+                Run(s, "CShapeCanvas1_MouseDown", s.CShapeCanvas1, New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
             End If
         Next
         Run(s, "butSaveThis_Click")

@@ -64,7 +64,7 @@ Public Class SeamlessTests
         Run(corner, "Handle_MouseMove", corner, New MouseEventArgs(MouseButtons.Left, 0, 4, 4 + grip.Top + 1 - corner.Bottom, 0))
         ss.cboZoomTarget.SelectedItem = "10"
         Using b As New Bitmap(ss.tCanvas.Width, ss.tCanvas.Height), g = Graphics.FromImage(b)
-            Run(ss, "pnlTargetCanvas_Paint", ss.tCanvas, New PaintEventArgs(g, New Rectangle(Point.Empty, b.Size)))
+            Run(ss, "tCanvas_Paint", ss.tCanvas, New PaintEventArgs(g, New Rectangle(Point.Empty, b.Size)))
         End Using
         ' Closed, so its thousands of one-pixel tiles are not painted again under later tests' windows.
         ss.Close()
