@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2, 6 and 8: new and resized canvases, zoom, back colour and transparency, export.
+''' New and resized canvases, zoom, back colour and transparency, export.
 ''' </summary>
 Public Class CanvasTests
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 3, 4 and 5: adding a layer through SelectShape, editing it, and the layer list.
+''' Adding a layer through SelectShape, editing it, and the layer list.
 ''' </summary>
 Public Class LayerTests
     Private ReadOnly Picture As String = Png(Path.Combine(Path.GetTempPath(), "pd-wide.png"), 1000, 500, Color.Red)

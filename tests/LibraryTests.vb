@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 9, 10 and 11: the Images tab, the shape maker's files and the Shapes tab.
+''' The Images tab, the shape maker's files and the Shapes tab.
 ''' </summary>
 Public Class LibraryTests
     <Fact>

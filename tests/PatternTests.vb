@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 7: pattern files, the Patterns tab and opening a pattern.
+''' Pattern files, the Patterns tab and opening a pattern.
 ''' </summary>
 Public Class PatternTests
     <Fact>

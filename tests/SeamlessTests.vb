@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 12: the seamless preview's marked tile, saved alone and as columns by rows.
+''' The seamless preview's marked tile, saved alone and as columns by rows.
 ''' </summary>
 Public Class SeamlessTests
     ''' <summary>

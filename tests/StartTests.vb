@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Jobs 1, 13 and 14: the start, Help, and the author kept across a close.
+''' The start, Help, and the author kept across a close.
 ''' </summary>
 Public Class StartTests
     Private Shared ReadOnly Settings As SolroRa.Applications.My.MySettings = SolroRa.Applications.My.MySettings.Default
