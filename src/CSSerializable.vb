@@ -1,5 +1,3 @@
-Imports System.Drawing
-Imports System.IO
 Imports System.Xml
 ''' <summary>
 ''' Serialize and DeSerialize a ComplexShape

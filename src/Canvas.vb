@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Drawing.Drawing2D
 ''' <summary>
 ''' Renders its shapes into a backing bitmap, then stretches that bitmap over the control when it
@@ -21,9 +20,8 @@ Public Class Canvas
 
         _drawImage = New Bitmap(defaultIMgSize.Width, defaultIMgSize.Height)
         gImg = Graphics.FromImage(_drawImage)
-        Dim f As Single = 200
         ' The fill reaches past the bitmap edges; GDI+ clips it to the 512x512 surface.
-        gImg.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, defaultIMgSize.Width + f, defaultIMgSize.Height + f))
+        gImg.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, defaultIMgSize.Width + 200, defaultIMgSize.Height + 200))
         Me.BackColor = Color.White
         Modified = True
     End Sub

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' One of eight 8-pixel grips on a parent control. ix 0 is top-left and the numbering runs
 ''' clockwise, so even numbers are corners and odd numbers are edge midpoints.
@@ -89,13 +87,13 @@ Public Class Handle
             ' other grips and the red box are not updated for this move.
             ' e is grip-local, so the grip's own place is added to compare the pointer with the parent.
             If Left + e.X >= par.Width Then
-                CType(sender, Control).Left = par.Width - 8
+                CType(sender, Control).Left = par.Width - defSize
                 Exit Sub
             ElseIf Left + e.X <= 0 Then
                 CType(sender, Control).Left = 0
                 Exit Sub
             ElseIf Top + e.Y >= par.Height Then
-                CType(sender, Control).Top = par.Height - 8
+                CType(sender, Control).Top = par.Height - defSize
                 Exit Sub
             ElseIf Top + e.Y <= 0 Then
                 CType(sender, Control).Top = 0

@@ -1,6 +1,3 @@
-#Region "Imported Namespaces"
-#End Region
-
 ''' <summary>
 ''' Holds only Layer controls, since every child is cast to Layer. The last child index is drawn at
 ''' Top 0, and index 0 is drawn lowest.

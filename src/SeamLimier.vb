@@ -1,5 +1,3 @@
-Imports System.Windows.Forms
-
 ''' <summary>
 ''' The marking box runs from handle 0's top-left to handle 4's bottom-right. The constructor adds
 ''' the handles first and in index order, so Controls(i) is handle i, and HAndleMoved relies on
