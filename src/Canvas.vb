@@ -21,7 +21,7 @@ Public Class Canvas
         _drawImage = New Bitmap(defaultIMgSize.Width, defaultIMgSize.Height)
         gImg = Graphics.FromImage(_drawImage)
         ' The fill reaches past the bitmap edges; GDI+ clips it to the 512x512 surface.
-        gImg.FillRectangle(New SolidBrush(Color.White), New Rectangle(0, 0, defaultIMgSize.Width + 200, defaultIMgSize.Height + 200))
+        gImg.FillRectangle(Brushes.White, New Rectangle(0, 0, defaultIMgSize.Width + 200, defaultIMgSize.Height + 200))
         Me.BackColor = Color.White
         Modified = True
     End Sub

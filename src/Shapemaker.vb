@@ -303,10 +303,13 @@ Friend Class Shapemaker
                             Case CShape.GradDir.BottomtoTop
                                 newAngle = -90
                         End Select
-                        Dim lngrbr As New Drawing2D.LinearGradientBrush(c.Path.GetBounds, c.Grad2Color, c.FillColor, newAngle)
-                        e.Graphics.FillPath(lngrbr, pth)
+                        Using lngrbr As New Drawing2D.LinearGradientBrush(c.Path.GetBounds, c.Grad2Color, c.FillColor, newAngle)
+                            e.Graphics.FillPath(lngrbr, pth)
+                        End Using
                     Else
-                        e.Graphics.FillPath(c.FillBrush, pth)
+                        Using br As Brush = c.FillBrush
+                            e.Graphics.FillPath(br, pth)
+                        End Using
                     End If
                 End If
                 Dim curPt, nextPt As Point
@@ -316,7 +319,11 @@ Friend Class Shapemaker
                     Else
                         If i > 1 Then curPt = nextPt
                         nextPt = poses(i)
-                        If c.Border Then e.Graphics.DrawLine(New Pen(c.BorderColor, c.BorderSize), curPt, nextPt)
+                        If c.Border Then
+                            Using p As New Pen(c.BorderColor, c.BorderSize)
+                                e.Graphics.DrawLine(p, curPt, nextPt)
+                            End Using
+                        End If
                     End If
                 Next
                 curPt = nextPt
@@ -363,10 +370,13 @@ Friend Class Shapemaker
                     Case GradDir.BottomtoTop
                         newAngle = -90
                 End Select
-                Dim lngrbr As New Drawing2D.LinearGradientBrush(pth.GetBounds, butGrad2Color.BackColor, butBackColor.BackColor, newAngle)
-                e.Graphics.FillPath(lngrbr, pth)
+                Using lngrbr As New Drawing2D.LinearGradientBrush(pth.GetBounds, butGrad2Color.BackColor, butBackColor.BackColor, newAngle)
+                    e.Graphics.FillPath(lngrbr, pth)
+                End Using
             Else
-                e.Graphics.FillPath(New SolidBrush(butBackColor.BackColor), pth)
+                Using br As New SolidBrush(butBackColor.BackColor)
+                    e.Graphics.FillPath(br, pth)
+                End Using
             End If
         End If
         If pts.Count > 0 Then
@@ -388,12 +398,16 @@ Friend Class Shapemaker
                     If chkTrackMouse.Checked Then e.Graphics.FillEllipse(Brushes.Blue, New Rectangle(nextPt.X - 3, nextPt.Y - 3, 6, 6))
                     ' Each edge uses the chosen border width, while the closing edge back to the
                     ' first point is always 1 pixel wide.
-                    e.Graphics.DrawLine(New Pen(butBordColor.BackColor, CType(nupdBorderSize.Value, Single)), curPt, nextPt)
+                    Using p As New Pen(butBordColor.BackColor, CType(nupdBorderSize.Value, Single))
+                        e.Graphics.DrawLine(p, curPt, nextPt)
+                    End Using
                 End If
             Next
             curPt = nextPt
             nextPt = pts(0)
-            e.Graphics.DrawLine(New Pen(butBordColor.BackColor, 1), curPt, nextPt)
+            Using p As New Pen(butBordColor.BackColor, 1)
+                e.Graphics.DrawLine(p, curPt, nextPt)
+            End Using
         End If
         e.Graphics.SmoothingMode = smod
     End Sub
