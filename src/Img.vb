@@ -1,4 +1,3 @@
-
 Public Class Img
     Implements IShape
 
